@@ -1,0 +1,86 @@
+Public Class frmHome
+    Private Sub btnClose_Click(sender As Object, e As EventArgs) Handles btnClose.Click
+        Dim response As String = MsgBox("Exit Application ?", MsgBoxStyle.Critical + MsgBoxStyle.YesNo, "Quit")
+        ' Only a Yes answer closes the connection and disposes the login form and this window.
+        If response = vbYes Then
+            If con.State = ConnectionState.Open Then con.Close()
+            frmLogin.Dispose()
+            Me.Dispose()
+        End If
+    End Sub
+
+    Private Sub btnMin_Click(sender As Object, e As EventArgs) Handles btnMin.Click
+        Me.WindowState = FormWindowState.Minimized
+    End Sub
+
+
+    Private Sub Button4_Click(sender As Object, e As EventArgs) Handles btnAutomateProcess.Click
+        ' TopLevel must be False before the form is added to pbLogo.Controls, because adding a
+        ' top-level form as a child control throws.
+        frmAutomate.TopLevel = False
+        pbLogo.Controls.Add(frmAutomate)
+        ' Opened pages stay in pbLogo, so BringToFront puts the chosen one above any page shown
+        ' earlier.
+        frmAutomate.BringToFront()
+        frmAutomate.Show()
+    End Sub
+
+    Private Sub btnDasboard_Click(sender As Object, e As EventArgs) Handles btnDasboard.Click
+        frmPFMS.TopLevel = False
+        pbLogo.Controls.Add(frmPFMS)
+        frmPFMS.BringToFront()
+        frmPFMS.Show()
+    End Sub
+
+    Private Sub btnDownloadTemplete_Click(sender As Object, e As EventArgs) Handles btnDownloadTemplete.Click
+        frmDownloadTemplete.TopLevel = False
+        pbLogo.Controls.Add(frmDownloadTemplete)
+        frmDownloadTemplete.BringToFront()
+        frmDownloadTemplete.Show()
+    End Sub
+
+    Private Sub btnChangePwd_Click(sender As Object, e As EventArgs) Handles btnChangePwd.Click
+        frmChangePwd.TopLevel = False
+        pbLogo.Controls.Add(frmChangePwd)
+        frmChangePwd.BringToFront()
+        frmChangePwd.Show()
+    End Sub
+
+    Private Sub btnLogOut_Click(sender As Object, e As EventArgs) Handles btnLogOut.Click
+        ' The shared connection is closed and disposed on logout, and the login window is reset
+        ' and shown before this window is disposed.
+        If con.State = ConnectionState.Open Then con.Close()
+        con.Dispose()
+        With frmLogin
+            .Show()
+            .txtUserId.Enabled = True
+            .txtPassword.Enabled = True
+            .txtUserId.Focus()
+            .frmLoginLoad()
+        End With
+        Me.Dispose()
+    End Sub
+    Private Sub btnTutorialVideo_Click(sender As Object, e As EventArgs) Handles btnTutorialVideo.Click
+        ' On .NET Framework, Process.Start hands the address to the shell, which opens it in the
+        ' default browser.
+        Process.Start("https://www.youtube.com/embed/videoseries?list=PLAYLIST_ID_PLACEHOLDER")
+
+    End Sub
+
+    Private Sub btnStockRegister_Click(sender As Object, e As EventArgs) Handles btnStockRegister.Click
+        frmStockRegister.TopLevel = False
+        pbLogo.Controls.Add(frmStockRegister)
+        frmStockRegister.BringToFront()
+        frmStockRegister.Show()
+    End Sub
+
+    Private Sub btnActivate_Click(sender As Object, e As EventArgs) Handles btnActivate.Click
+
+    End Sub
+    Private Sub btnCashBook_Click(sender As Object, e As EventArgs) Handles btnCashBook.Click
+        frmCashBook.TopLevel = False
+        pbLogo.Controls.Add(frmCashBook)
+        frmCashBook.BringToFront()
+        frmCashBook.Show()
+    End Sub
+End Class
