@@ -1261,4 +1261,11 @@ ProcessProper:
         Me.btnOff.Focus()
     End Sub
 
+    ' Each browse button lets the user pick an Excel file and puts its path into the box beside it.
+    Private Sub btnBrowse_Click(sender As Object, e As EventArgs) Handles btnOff.Click, btnOn.Click
+        Dim dlg As New OpenFileDialog With {.Filter = "Excel Files|*.xlsx;*.xlsm;*.xls"}
+        If dlg.ShowDialog() = DialogResult.OK Then
+            If sender Is btnOff Then txtOff.Text = dlg.FileName Else txtOn.Text = dlg.FileName
+        End If
+    End Sub
 End Class

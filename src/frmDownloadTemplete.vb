@@ -342,7 +342,7 @@ Public Class frmDownloadTemplete
                 newWorkbook.SaveAs(FILE_NAME, _
                                  Microsoft.Office.Interop.Excel.XlFileFormat.xlWorkbookDefault, Missing, Missing, _
                                  Missing, Missing, Microsoft.Office.Interop.Excel.XlSaveAsAccessMode.xlNoChange)
-                MsgBox("The file has been saved at " & Environment.GetFolderPath(Environment.SpecialFolder.Desktop) & "\temp MIS.xlsx")
+                MsgBox("The file has been saved at " & FILE_NAME)
             End If
 
 
@@ -386,7 +386,7 @@ Public Class frmDownloadTemplete
         ' items set in the designer.
         If cmbTemplete.Text = "Bulk Monthly Data Entry Templete (Blank)" Then
             Bulk_Monthly_Data_Entry_Templete_Blank()
-        ElseIf cmbTemplete.Text = "" Then
+        ElseIf cmbTemplete.Text = "Bulk Monthly Data Entry Templete (Filled with School Name)" Then
             Bulk_Monthly_Data_Entry_Templete_Filled()
         End If
         btnDownload.Enabled = True
