@@ -1,7 +1,7 @@
 Imports MySql.Data.MySqlClient
 Public Class frmNewUser
     Private Sub btnClose_Click(sender As Object, e As EventArgs) Handles btnClose.Click
-        Me.Dispose()
+        Me.Close()
     End Sub
 
     Private Sub btnRegister_Click(sender As Object, e As EventArgs) Handles btnRegister.Click
@@ -37,7 +37,7 @@ Public Class frmNewUser
             insertQuery.Parameters.Add("@BlockMuni", MySqlDbType.String).Value = txtBlock.Text.Trim()
             insertQuery.ExecuteNonQuery()
             MsgBox("Registration completed, Please sign in.", vbInformation, "PM-POSHAN MIS PRO")
-            Me.Dispose()
+            Me.Close()
         Catch ex As Exception
             MsgBox(ex.Message.ToString())
         Finally

@@ -52,7 +52,8 @@ Friend Class Dialogs
             Dim act = Steps.Peek()(f)
             If act IsNot Nothing Then
                 Steps.Dequeue()
-                act()
+                ' Posted, so that this tick ends first: a dialog that the act opens needs the timer free to tick.
+                f.BeginInvoke(act)
                 Return
             End If
         Next
