@@ -85,10 +85,14 @@ Public MustInherit Class AppTest
     End Property
 
     Protected Sub New()
-        Dispose()
+        Clean()
     End Sub
 
-    Public Sub Dispose() Implements IDisposable.Dispose
+    Public Overridable Sub Dispose() Implements IDisposable.Dispose
+        Clean()
+    End Sub
+
+    Private Sub Clean()
         For Each form In Application.OpenForms.Cast(Of Form)().ToArray()
             form.Dispose()
         Next
