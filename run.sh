@@ -17,7 +17,7 @@ export MONO_IOMAP=all
 if [ "${1:-}" = test ]; then
     dotnet build tests
     xvfb-run -a mono "${NUGET_PACKAGES:-$HOME/.nuget/packages}/xunit.runner.console/2.9.3/tools/net472/xunit.console.exe" \
-        tests/bin/Debug/net48/PMPOSHANMISPRO.Tests.dll -parallel none
+        tests/bin/Debug/net48/PMPOSHANMISPRO.Tests.dll -parallel none -noappdomain
 else
     dotnet build src
     if [ -n "${DISPLAY:-}" ]; then

@@ -19,6 +19,8 @@ Public Class AccountTests
         Next
         F.frmLogin.Show()
         ClickLink(F.frmLogin.linklblRegisterNow)
+        ' The dialog is closed, not disposed: left to the finalizer, its Dispose fails under Mono.
+        F.frmNewUser.Dispose()
         d.Dispose()
         Return d
     End Function

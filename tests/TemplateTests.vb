@@ -1,6 +1,6 @@
 Public Class TemplateTests
     Inherits AppTest
-        Private ReadOnly Desktop As String = Path.Combine(Path.GetTempPath(), "pmposhan-desktop")
+    Private ReadOnly Desktop As String = Path.Combine(Path.GetTempPath(), "pmposhan-desktop")
 
     Public Sub New()
         If Directory.Exists(Desktop) Then Directory.Delete(Desktop, True)
