@@ -86,6 +86,17 @@ Public Class AutomateTests
     End Function
 
     <Fact>
+    Public Sub BrowseButtonsPutThePickedFilesInTheirBoxes()
+        MakeBooks({(1001, "1|Pri", 1, 1000)})
+        Using d As New Dialogs(Offline, Upload)
+            F.frmAutomate.btnOff.PerformClick()
+            F.frmAutomate.btnOn.PerformClick()
+        End Using
+        Assert.Equal(Offline, F.frmAutomate.txtOff.Text)
+        Assert.Equal(Upload, F.frmAutomate.txtOn.Text)
+    End Sub
+
+    <Fact>
     Public Sub GoIsRefusedWithoutLicenceOrAPath()
         MakeBooks({(1001, "1|Pri", 1, 1000)})
         Dim before = File.ReadAllBytes(Upload).Concat(File.ReadAllBytes(Offline)).ToArray()

@@ -9,7 +9,7 @@ Friend Class Dialogs
     Private ReadOnly Steps As New Queue(Of Func(Of Form, Action))
     Private WithEvents Clock As New Timer With {.Interval = 50, .Enabled = True}
 
-    ' Each answer clicks that button on the next message box, or is typed into the next InputBox before OK.
+    ' Each answer clicks that button on the next message box, or is typed into the next InputBox or file dialog before OK or Open.
     Public Sub New(ParamArray answers As String())
         For Each a In answers
             Answer(a)
@@ -22,6 +22,11 @@ Friend Class Dialogs
                               Return Sub()
                                          Seen.Add(f.Text & ": " & CStr(f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)))
                                          Click(f, text)
+                                     End Sub
+                          ElseIf f.GetType().Name = "DialogForm" Then
+                              Return Sub()
+                                         All(Of ComboBox)(f).Last(Function(c) c.GetType() Is GetType(ComboBox)).Text = text
+                                         Click(f, "Open")
                                      End Sub
                           ElseIf f.GetType() Is GetType(Form) Then
                               Return Sub()
