@@ -131,10 +131,7 @@ Public Class Range
         End Set
     End Property
 
-    Public Property MergeCells As Boolean
-        Get
-            Return Rng.IsMerged()
-        End Get
+    Public WriteOnly Property MergeCells As Boolean
         Set(value As Boolean)
             If value Then Rng.Merge() Else Rng.Unmerge()
         End Set
@@ -187,12 +184,6 @@ Public Class Range
     Public ReadOnly Property Row As Integer
         Get
             Return Rng.RangeAddress.FirstAddress.RowNumber
-        End Get
-    End Property
-
-    Public ReadOnly Property Count As Long
-        Get
-            Return CLng(Rng.RowCount()) * Rng.ColumnCount()
         End Get
     End Property
 
