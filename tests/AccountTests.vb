@@ -12,7 +12,7 @@ Public Class AccountTests
                 reg.txtDistrict.Text = "DistrictA"
                 reg.txtBlock.Text = "BlockA"
                 reg.btnRegister.PerformClick()
-                If Not reg.IsDisposed Then reg.btnClose.PerformClick()
+                If reg.Visible Then reg.btnClose.PerformClick()
             End Sub)
         For Each a In answers
             d.Answer(a)
