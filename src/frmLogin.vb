@@ -247,6 +247,7 @@ Public Class frmLogin
 
     Private Sub linklblRegisterNow_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles linklblRegisterNow.LinkClicked
         frmNewUser.ShowDialog()
+        frmNewUser.Dispose()
 
     End Sub
 

@@ -3,8 +3,10 @@ Public Class AccountTests
 
     Private Function Register(name As String, mobileNo As String, ParamArray answers As String()) As Dialogs
         Dim d As New Dialogs()
+        Dim shown As PM_POSHAN_MIS_PRO.frmNewUser = Nothing
         d.On(Of PM_POSHAN_MIS_PRO.frmNewUser)(
             Sub(reg)
+                shown = reg
                 reg.txtName.Text = name
                 reg.txtMobile.Text = mobileNo
                 reg.txtPassword.Text = Password
@@ -19,8 +21,8 @@ Public Class AccountTests
         Next
         F.frmLogin.Show()
         ClickLink(F.frmLogin.linklblRegisterNow)
-        ' The dialog is closed, not disposed: left to the finalizer, its Dispose fails under Mono.
-        F.frmNewUser.Dispose()
+        ' Left to the finalizer, an undisposed dialog fails under Mono when the program exits.
+        Assert.True(shown.IsDisposed)
         d.Dispose()
         Return d
     End Function
