@@ -21,29 +21,29 @@ Public Class frmHome
         pbLogo.Controls.Add(frmAutomate)
         ' Opened pages stay in pbLogo, so BringToFront puts the chosen one above any page shown
         ' earlier.
-        frmAutomate.BringToFront()
         frmAutomate.Show()
+        frmAutomate.BringToFront()
     End Sub
 
     Private Sub btnDasboard_Click(sender As Object, e As EventArgs) Handles btnDasboard.Click
         frmPFMS.TopLevel = False
         pbLogo.Controls.Add(frmPFMS)
-        frmPFMS.BringToFront()
         frmPFMS.Show()
+        frmPFMS.BringToFront()
     End Sub
 
     Private Sub btnDownloadTemplete_Click(sender As Object, e As EventArgs) Handles btnDownloadTemplete.Click
         frmDownloadTemplete.TopLevel = False
         pbLogo.Controls.Add(frmDownloadTemplete)
-        frmDownloadTemplete.BringToFront()
         frmDownloadTemplete.Show()
+        frmDownloadTemplete.BringToFront()
     End Sub
 
     Private Sub btnChangePwd_Click(sender As Object, e As EventArgs) Handles btnChangePwd.Click
         frmChangePwd.TopLevel = False
         pbLogo.Controls.Add(frmChangePwd)
-        frmChangePwd.BringToFront()
         frmChangePwd.Show()
+        frmChangePwd.BringToFront()
     End Sub
 
     Private Sub btnLogOut_Click(sender As Object, e As EventArgs) Handles btnLogOut.Click
@@ -70,8 +70,8 @@ Public Class frmHome
     Private Sub btnStockRegister_Click(sender As Object, e As EventArgs) Handles btnStockRegister.Click
         frmStockRegister.TopLevel = False
         pbLogo.Controls.Add(frmStockRegister)
-        frmStockRegister.BringToFront()
         frmStockRegister.Show()
+        frmStockRegister.BringToFront()
     End Sub
 
     Private Sub btnActivate_Click(sender As Object, e As EventArgs) Handles btnActivate.Click
@@ -80,7 +80,7 @@ Public Class frmHome
     Private Sub btnCashBook_Click(sender As Object, e As EventArgs) Handles btnCashBook.Click
         frmCashBook.TopLevel = False
         pbLogo.Controls.Add(frmCashBook)
-        frmCashBook.BringToFront()
         frmCashBook.Show()
+        frmCashBook.BringToFront()
     End Sub
 End Class

@@ -104,6 +104,29 @@ Public Class SignInTests
         End Using
     End Sub
 
+    ' The colour drawn at the top left of Home's pages: the Dashboard's title bar is Silver, Automate MIS has none.
+    Private Function TopLeftColour() As Integer
+        For i = 1 To 10
+            Application.DoEvents()
+            Threading.Thread.Sleep(20)
+        Next
+        Using shot As New Bitmap(1, 1), g = Graphics.FromImage(shot)
+            g.CopyFromScreen(F.frmHome.pbLogo.PointToScreen(New Point(10, 10)), Point.Empty, shot.Size)
+            Return shot.GetPixel(0, 0).ToArgb()
+        End Using
+    End Function
+
+    <Fact>
+    Public Sub HomeButtonsBringTheirPageToTheFront()
+        AddUser()
+        SignIn()
+        Assert.Equal(Color.Silver.ToArgb(), TopLeftColour())
+        F.frmHome.btnAutomateProcess.PerformClick()
+        Assert.NotEqual(Color.Silver.ToArgb(), TopLeftColour())
+        F.frmHome.btnDasboard.PerformClick()
+        Assert.Equal(Color.Silver.ToArgb(), TopLeftColour())
+    End Sub
+
     <Fact>
     Public Sub LogOutReturnsToLoginAndExitClosesTheProgram()
         AddUser()
