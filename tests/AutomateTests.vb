@@ -22,7 +22,8 @@ Public Class AutomateTests
     End Sub
 
     ' The upload workbook (Yr_Data from row 10, protected, and x) and the offline sheet (Sheet1 from row 4),
-    ' one school a row; Sheet1 lists the schools from the given index on.
+    ' one school a row; Sheet1 lists the schools from the given index on. Both hold the empty fill as other
+    ' programs write it: a patternFill without a patternType.
     Private Shared Sub MakeBooks(schools As (Dise As Integer, Category As String, Cooks As Integer, Honorarium As Integer)(), Optional firstInSheet1 As Integer = 0)
         Using book As New XLWorkbook()
             Dim yr = book.AddWorksheet("Yr_Data")
@@ -30,7 +31,7 @@ Public Class AutomateTests
                 Dim r = 10 + i
                 Dim values As Object() = {i + 5, "StateA", "DistrictA", "BlockA", Nothing, "School’ " & schools(i).Dise, Nothing, schools(i).Category, 40, 60, 50, "FY 2021-2022", "JAN"}
                 For c = 0 To values.Length - 1
-                    If values(c) IsNot Nothing Then yr.Cell(r, c + 1).Value = values(c)
+                    If values(c) IsNot Nothing Then yr.Cell(r, c + 1).Value = XLCellValue.FromObject(values(c))
                 Next
                 For Each c In {27, 31, 35, 40, 44, 48, 52, 56, 60, 64, 68}
                     yr.Cell(r, c).Value = c * 10 + i
@@ -72,6 +73,13 @@ Public Class AutomateTests
             Next
             book.SaveAs(Offline)
         End Using
+        For Each file In {Upload, Offline}
+            Using doc = DocumentFormat.OpenXml.Packaging.SpreadsheetDocument.Open(file, True)
+                For Each fill In doc.WorkbookPart.WorkbookStylesPart.Stylesheet.Descendants(Of DocumentFormat.OpenXml.Spreadsheet.PatternFill)()
+                    If fill.PatternType?.InnerText = "none" Then fill.PatternType = Nothing
+                Next
+            End Using
+        Next
     End Sub
 
     ' Picks both files and clicks Go, answering the messages in turn.

@@ -117,7 +117,7 @@ Public Class Range
         Me.Rng = Rng
     End Sub
 
-    ' An empty cell reads as Nothing; a number as Double, text as String.
+    ' An empty cell reads as Nothing; a number as Double, text as String, a date as Date, a logical value as Boolean.
     Public Property Value As Object
         Get
             Return CellValue(Rng.FirstCell())
@@ -126,7 +126,7 @@ Public Class Range
             If value Is Nothing Then
                 Rng.Clear(XLClearOptions.Contents)
             Else
-                Rng.Value = value
+                Rng.Value = XLCellValue.FromObject(value, Globalization.CultureInfo.CurrentCulture)
             End If
         End Set
     End Property
@@ -214,8 +214,12 @@ Public Class Range
                 Return Cell.GetDouble()
             Case XLDataType.Text
                 Return Cell.GetString()
+            Case XLDataType.DateTime
+                Return Cell.GetDateTime()
+            Case XLDataType.Boolean
+                Return Cell.GetBoolean()
             Case Else
-                Return Cell.Value
+                Return Cell.Value.ToString()
         End Select
     End Function
 End Class
