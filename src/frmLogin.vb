@@ -44,17 +44,7 @@ Public Class frmLogin
             Exit Sub
         End If
         lblWait.Visible = True
-        If chkRememberMe.Checked = True Then
-            My.Settings.rememberMe = True
-            My.Settings.userId = Trim(txtUserId.Text.ToString())
-            My.Settings.password = Trim(txtPassword.Text.ToString())
-            My.Settings.Save()
-            My.Settings.Reload()
-        Else
-            My.Settings.rememberMe = False
-            My.Settings.Save()
-            My.Settings.Reload()
-        End If
+        Dim rememberMe As Boolean = chkRememberMe.Checked
         Dim password As String = txtPassword.Text.Trim()
         Dim mobile As String = txtUserId.Text.Trim()
         txtPassword.PasswordChar = "*"
@@ -126,6 +116,18 @@ Public Class frmLogin
                 insertQuery.Parameters.Add("@timestamp", MySqlDbType.DateTime).Value = OnlineDateAndTime()
                 insertQuery.Parameters.Add("@id", MySqlDbType.Int32).Value = userID
                 insertQuery.ExecuteNonQuery()
+                ' Remember Me keeps only credentials that have signed in.
+                If rememberMe = True Then
+                    My.Settings.rememberMe = True
+                    My.Settings.userId = mobile
+                    My.Settings.password = password
+                    My.Settings.Save()
+                    My.Settings.Reload()
+                Else
+                    My.Settings.rememberMe = False
+                    My.Settings.Save()
+                    My.Settings.Reload()
+                End If
                 frmHome.Show()
                 frmHome.lbAppTitle.Text = "PM-POSHAN MIS Pro - " + AppVersion
                 frmHome.btnDasboard.PerformClick()
@@ -178,7 +180,11 @@ Public Class frmLogin
             txtUserId.Clear()
             txtPassword.Clear()
             lblWait.Visible = False
-            Me.Hide()
+            txtUserId.Enabled = True
+            txtPassword.Enabled = True
+            chkShowPassword.Enabled = True
+            ' The login window stays for another try unless Home has already opened.
+            If frmHome.Visible Then Me.Hide()
             If con.State = ConnectionState.Open Then
                 con.Close()
             End If
@@ -242,6 +248,10 @@ Public Class frmLogin
             End If
         Catch ex As Exception
             MsgBox(ex.Message.ToString())
+        Finally
+            If con.State = ConnectionState.Open Then
+                con.Close()
+            End If
         End Try
     End Sub
 

@@ -56,6 +56,24 @@ Public Class SignInTests
     End Sub
 
     <Fact>
+    Public Sub DatabaseErrorLeavesTheLoginWindowForAnotherTry()
+        AddUser()
+        Sql("RENAME TABLE appTable TO appTableAway")
+        Try
+            Using d As New Dialogs("OK")
+                SignIn()
+                Assert.Contains("appTable' doesn't exist", d.Seen.Single())
+            End Using
+            Assert.True(F.frmLogin.Visible)
+            Assert.True(F.frmLogin.txtUserId.Enabled AndAlso F.frmLogin.txtPassword.Enabled)
+        Finally
+            Sql("RENAME TABLE appTableAway TO appTable")
+        End Try
+        SignIn()
+        Assert.True(F.frmHome.Visible)
+    End Sub
+
+    <Fact>
     Public Sub OtherVersionOffersTheUpdateAndClosesTheLogin()
         AddUser()
         Sql("UPDATE appTable SET cVer = '9.9' WHERE id = 1")
@@ -84,6 +102,13 @@ Public Class SignInTests
             Assert.Equal(Mobile, F.frmLogin.txtUserId.Text)
             Assert.Equal(Password, F.frmLogin.txtPassword.Text)
             Assert.True(F.frmLogin.chkRememberMe.Checked)
+            ' A password that is refused is not remembered.
+            Using d As New Dialogs("OK")
+                SignIn("wrong")
+            End Using
+            F.frmLogin.Dispose()
+            F.frmLogin.Show()
+            Assert.Equal(Password, F.frmLogin.txtPassword.Text)
         Finally
             PM_POSHAN_MIS_PRO.My.MySettings.Default.rememberMe = False
             PM_POSHAN_MIS_PRO.My.MySettings.Default.Save()
