@@ -382,11 +382,12 @@ Partial Public Class frmAutomate
                             ' Characters 4 to 12 of Yr_Data column 12 must equal Sheet1 column
                             ' D: a cell whose 4th to 12th characters are 2021-2022 matches D =
                             ' 2021-2022. Either answer overwrites D with the Yr_Data year. Yes
-                            ' skips this school's figures; No also writes the remark and stops
-                            ' the run.
+                            ' skips this school's figures and blocks the macro through bool; No
+                            ' also writes the remark and stops the run.
                             Dim ResStr As String
                             ResStr = MsgBox("School= " & mystr & vbCrLf & "Financial Year Does not matched." & vbCrLf & "Would you like to continue?", MsgBoxStyle.Information + MsgBoxStyle.YesNo)
                             If ResStr = vbYes Then
+                                bool = False
                                 str2 = "Financial Year Does not matched."
                                 ExWSPFMS.Cells(SchoolName, 4).value = Mid(ExWS.Cells(row, 12).value, 4, 9)
                                 GoTo ProcessNext
@@ -751,7 +752,7 @@ Partial Public Class frmAutomate
                                 ExWS.Cells(row, 76).value = ""
                             End If
 
-                            If ExWSPFMS.Cells(SchoolName, 77).value < -1 Then
+                            If ExWSPFMS.Cells(SchoolName, 41).value < -1 Then
                             Else
                                 ExWS.Cells(row, 77).value = ExWSPFMS.Cells(SchoolName, 41).value
                             End If
@@ -790,7 +791,7 @@ Partial Public Class frmAutomate
                                 ' in Yr_Data unwritten and blocks the macro; No stops the run.
                                 ' IFATotal is used only in this message.
                                 Dim str6 As String
-                                str6 = MsgBox("School= " & mystr & vbCrLf & "Enrolment= " & sum & vbCrLf & "Total IFA Tablet (Boys+Girls)= " & IFATotal & vbCrLf & "Sum of Children [Boys and Girls] received 4 IFA tablet shuold not be greater than School Enrolment. Kindly Enter correct no. of Boys or Girls Children. " & vbCrLf & "Would you like to continue?", MsgBoxStyle.YesNo + MsgBoxStyle.Information, MsgBoxStyle.Critical)
+                                str6 = MsgBox("School= " & mystr & vbCrLf & "Enrolment= " & sum & vbCrLf & "Total IFA Tablet (Boys+Girls)= " & IFATotal & vbCrLf & "Sum of Children [Boys and Girls] received 4 IFA tablet shuold not be greater than School Enrolment. Kindly Enter correct no. of Boys or Girls Children. " & vbCrLf & "Would you like to continue?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical)
                                 If str6 = vbYes Then
                                     bool = False
                                 Else
@@ -806,7 +807,7 @@ Partial Public Class frmAutomate
                             ' blocks the macro, and No stops the run.
                             If ExWSPFMS.Cells(SchoolName, 45).value > sum Then
                                 Dim str5 As String
-                                str5 = MsgBox("School= " & mystr & vbCrLf & "No. of children screened by mobile health (RBSK) team can not be greater than School Enrolment. Kindly Enter correct no. of Children. " & vbCrLf & "Would you like to continue?", MsgBoxStyle.YesNo + MsgBoxStyle.Information, MsgBoxStyle.Critical)
+                                str5 = MsgBox("School= " & mystr & vbCrLf & "No. of children screened by mobile health (RBSK) team can not be greater than School Enrolment. Kindly Enter correct no. of Children. " & vbCrLf & "Would you like to continue?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical)
                                 If str5 = vbYes Then
                                     bool = False
                                 Else
@@ -818,7 +819,7 @@ Partial Public Class frmAutomate
 
                             If ExWSPFMS.Cells(SchoolName, 46).value > sum Then
                                 Dim str4 As String
-                                str4 = MsgBox("School= " & mystr & vbCrLf & "No. of children referred by mobile health (RBSK) team can not be greater than School Enrolment. Kindly Enter correct no. of Children. " & vbCrLf & "Would you like to continue?", MsgBoxStyle.YesNo + MsgBoxStyle.Information, MsgBoxStyle.Critical)
+                                str4 = MsgBox("School= " & mystr & vbCrLf & "No. of children referred by mobile health (RBSK) team can not be greater than School Enrolment. Kindly Enter correct no. of Children. " & vbCrLf & "Would you like to continue?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical)
                                 If str4 = vbYes Then
                                     bool = False
                                 Else
@@ -829,9 +830,11 @@ Partial Public Class frmAutomate
                             End If
 
                             ' K ends as the number of the last cook slot that has text, not a
-                            ' count of filled slots: names in slots 1 and 3 only give K = 3.
+                            ' count of filled slots: names in slots 1 and 3 only give K = 3, and
+                            ' no names give K = 0.
                             ' The ten name slots sit three columns apart (78, 81 … 105). Each
                             ' amount goes two columns to the right of its name (80, 83 … 107).
+                            K = 0
                             If Len(ExWS.Cells(row, 78).value) > 0 Then
                                 K = 1
                             End If

@@ -162,7 +162,7 @@ Public Class AutomateTests
 
     <Fact>
     Public Sub HonorariumIsSplitOverTheCookSlots()
-        MakeBooks({(1001, "1|Pri", 3, 3500), (1002, "1|Pri", 4, 2000), (1003, "1|Pri", 2, 7500), (1004, "1|Pri", 3, 5300)})
+        MakeBooks({(1001, "1|Pri", 3, 3500), (1002, "1|Pri", 4, 2000), (1003, "1|Pri", 2, 7500), (1004, "1|Pri", 3, 5300), (1005, "1|Pri", 0, 1000)})
         Go("OK", "OK")
         Using book As New XLWorkbook(Upload)
             Dim yr = book.Worksheet("Yr_Data")
@@ -171,11 +171,13 @@ Public Class AutomateTests
             Assert.Equal({"1000", "1000", "0", "0"}, slots(11))
             Assert.Equal({"4500", "3000", "", ""}, slots(12))
             Assert.Equal({"2300", "2000", "1000", ""}, slots(13))
+            ' No cook names: the slots of the school above are not carried over.
+            Assert.Equal({"1000", "", "", ""}, slots(14))
         End Using
     End Sub
 
     <Fact>
-    Public Sub OtherStateStopsMissingSchoolIsSkippedOtherMonthIsRemoved()
+    Public Sub OtherStateStopsMissingSchoolOrOtherYearIsSkippedOtherMonthIsRemoved()
         MakeBooks({(1001, "1|Pri", 1, 1000)})
         State = "StateB"
         Assert.Equal("PMPOSHANMISPRO: State Not Matched", Go("OK").Single())
@@ -195,6 +197,15 @@ Public Class AutomateTests
             Assert.True(book.Worksheet("Yr_Data").Cell(10, 15).IsEmpty())
             Assert.Equal(40.0, book.Worksheet("Yr_Data").Cell(11, 15).GetDouble())
         End Using
+
+        MakeBooks({(1001, "1|Pri", 1, 1000), (1002, "1|Pri", 1, 1000)})
+        Using book As New XLWorkbook(Offline)
+            book.Worksheet("Sheet1").Cell(4, 4).Value = "2020-2021"
+            book.Save()
+        End Using
+        seen = Go("Yes", "OK")
+        Assert.StartsWith("PMPOSHANMISPRO: School= School’ 1001" & vbCrLf & "Financial Year Does not matched.", seen(0))
+        Assert.StartsWith("PMPOSHANMISPRO: XML couldn't be created", seen(1))
 
         MakeBooks({(1001, "1|Pri", 1, 1000), (1002, "1|Pri", 1, 1000)})
         Using book As New XLWorkbook(Offline)

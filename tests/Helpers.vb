@@ -52,7 +52,12 @@ Friend Class Dialogs
     End Property
 
     Private Sub Clock_Tick(sender As Object, e As EventArgs) Handles Clock.Tick
-        If Steps.Count = 0 Then Return
+        If Steps.Count = 0 Then
+            ' A message box that no answer expects is seen and closed with its last button, so its test fails and does not hang.
+            Dim box = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.GetType().Name = "MessageBoxForm")
+            If box IsNot Nothing Then Answer(All(Of Button)(box).Last().Text.Replace("&", ""))
+            Return
+        End If
         For Each f In Application.OpenForms.Cast(Of Form)().ToArray()
             Dim act = Steps.Peek()(f)
             If act IsNot Nothing Then
