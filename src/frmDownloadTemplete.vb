@@ -163,10 +163,9 @@ Public Class frmDownloadTemplete
             FILE_NAME = Environment.GetFolderPath(Environment.SpecialFolder.Desktop) & "\Bulk_Monthly_Data_Entry_Templete.xlsx"
 
 
-            ' When the base name is taken, only the "(1)" name is tried, because the loop runs
-            ' once. If both files exist, nothing is saved and no message is shown.
+            ' When the base name is taken, the first free name of "(1)", "(2)" and so on is used.
             If IO.File.Exists(FILE_NAME) = True Then
-                For i As Integer = 1 To 1
+                For i As Integer = 1 To Integer.MaxValue
                     If System.IO.File.Exists(Environment.GetFolderPath(Environment.SpecialFolder.Desktop) & "\Bulk_Monthly_Data_Entry_Templete(" & i & ").xlsx") = False Then
                         ' xlWorkbookDefault writes the .xlsx format, matching the extension in the
                         ' name.
@@ -213,7 +212,7 @@ Public Class frmDownloadTemplete
 
     ''' <summary>
     ''' The Excel objects are created before the Try, so a failure starting Excel propagates to the
-    ''' caller. Anything thrown later is caught without a message, and Finally still closes, quits
+    ''' caller. Anything thrown later is shown in a message box, and Finally still closes, quits
     ''' and releases.
     ''' </summary>
     Sub Bulk_Monthly_Data_Entry_Templete_Filled()
@@ -324,10 +323,10 @@ Public Class frmDownloadTemplete
 
             End With
             If IO.File.Exists(FILE_NAME) = True Then
-                ' Both loops run once, so as in the blank version only the "(1)" name is tried
-                ' when the base name is taken.
-                For i = 1 To 1
-                    For j = 1 To 1
+                ' As in the blank version, the first free numbered name is used when the base name
+                ' is taken; the outer loop runs once.
+                For j = 1 To 1
+                    For i = 1 To Integer.MaxValue
                         If System.IO.File.Exists(Environment.GetFolderPath(Environment.SpecialFolder.Desktop) & "\Bulk_Monthly_Data_Entry_Templete(" & i & ").xlsx") = False Then
                             newWorkbook.SaveAs(Environment.GetFolderPath(Environment.SpecialFolder.Desktop) & "\Bulk_Monthly_Data_Entry_Templete(" & i & ").xlsx", _
                                       Microsoft.Office.Interop.Excel.XlFileFormat.xlWorkbookDefault, Missing, Missing, _
@@ -347,7 +346,7 @@ Public Class frmDownloadTemplete
 
 
         Catch ex As Exception
-
+            MsgBox(ex.Message, vbCritical)
         Finally
             newWorkbook.Close()
             newApp.Quit()

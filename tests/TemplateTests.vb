@@ -43,6 +43,7 @@ Public Class TemplateTests
         End Using
         Assert.Equal("PMPOSHANMISPRO: The file has been saved at " & Desktop & "\Bulk_Monthly_Data_Entry_Templete(1).xlsx", Download(1))
         Assert.True(File.Exists(Path.Combine(Desktop, "Bulk_Monthly_Data_Entry_Templete(1).xlsx")))
+        Assert.Equal("PMPOSHANMISPRO: The file has been saved at " & Desktop & "\Bulk_Monthly_Data_Entry_Templete(2).xlsx", Download(1))
     End Sub
 
     <Fact>
@@ -51,6 +52,8 @@ Public Class TemplateTests
         Using book As New XLWorkbook(Path.Combine(Desktop, "Bulk_Monthly_Data_Entry_Templete.xlsx"))
             Assert.Equal("Dise Code", book.Worksheet("Sheet1").Cell("C1").GetString())
         End Using
+        File.WriteAllText(Path.Combine(Desktop, "Bulk_Monthly_Data_Entry_Templete(1).xlsx"), "")
+        Assert.Equal("PMPOSHANMISPRO: The file has been saved at " & Desktop & "\Bulk_Monthly_Data_Entry_Templete(2).xlsx", Download(2))
     End Sub
 
     <Fact>
