@@ -24,14 +24,14 @@ Public Class frmDownloadTemplete
     End Sub
 
     ''' <summary>
-    ''' Every step, including Close, Quit and the release, sits inside the Try, so cleanup runs only
-    ''' when all earlier steps succeeded; any exception is shown in a message box.
+    ''' Any exception is shown in a message box; Close, Quit and the release sit in Finally, so they
+    ''' run whether or not the earlier steps succeeded.
     ''' </summary>
     Sub Bulk_Monthly_Data_Entry_Templete_Blank()
+        Dim newApp As Microsoft.Office.Interop.Excel.Application = Nothing
+        Dim NewWorksheet As Microsoft.Office.Interop.Excel.Worksheet
+        Dim newWorkbook As Microsoft.Office.Interop.Excel.Workbook = Nothing
         Try
-            Dim newApp As Microsoft.Office.Interop.Excel.Application
-            Dim NewWorksheet As Microsoft.Office.Interop.Excel.Worksheet
-            Dim newWorkbook As Microsoft.Office.Interop.Excel.Workbook
             Dim missing As Object
             ' An Application created through automation starts hidden, so no Excel window appears
             ' while the sheet is built.
@@ -184,20 +184,24 @@ Public Class frmDownloadTemplete
                 MsgBox("The file has been saved at " & Environment.GetFolderPath(Environment.SpecialFolder.Desktop) & "\Bulk_Monthly_Data_Entry_Templete.xlsx")
             End If
 
-            ' The workbook is closed before Quit so the instance has no open workbook when it
-            ' shuts down.
-            newWorkbook.Close()
-            newApp.Quit()
+        Catch ex As Exception
+            MsgBox(ex.Message, vbCritical)
+        Finally
+            ' The workbook is closed without saving (it was saved above, or the save failed) before
+            ' Quit, so the instance has no open workbook and shows no save prompt. Quit runs even if
+            ' Close throws; each is skipped when its object was never created.
+            Try
+                If newWorkbook IsNot Nothing Then newWorkbook.Close(False)
+            Finally
+                If newApp IsNot Nothing Then newApp.Quit()
+            End Try
 
             ' Only the Application is released explicitly. The workbook and worksheet wrappers are
-            ' just dropped and left to the GC.Collect in Finally.
+            ' just dropped and left to the GC.Collect below.
             ReleaseObject(newApp)
             NewWorksheet = Nothing
             newWorkbook = Nothing
             newApp = Nothing
-        Catch ex As Exception
-            MsgBox(ex.Message, vbCritical)
-        Finally
             GC.Collect()
         End Try
     End Sub
@@ -348,8 +352,13 @@ Public Class frmDownloadTemplete
         Catch ex As Exception
             MsgBox(ex.Message, vbCritical)
         Finally
-            newWorkbook.Close()
-            newApp.Quit()
+            ' Closed without saving, so an unsaved workbook shows no save prompt; Quit runs even if
+            ' Close throws.
+            Try
+                newWorkbook.Close(False)
+            Finally
+                newApp.Quit()
+            End Try
 
             ReleaseObject(newApp)
             NewWorksheet = Nothing

@@ -50,8 +50,8 @@ Public Class Workbook
         Book.SaveAs(Filename.Replace("\"c, IO.Path.DirectorySeparatorChar))
     End Sub
 
-    ' Closes without saving.
-    Public Sub Close()
+    ' Closes without saving, whatever SaveChanges says.
+    Public Sub Close(Optional SaveChanges As Object = Nothing)
         Book.Dispose()
     End Sub
 End Class
