@@ -388,7 +388,7 @@ Public Class frmDownloadTemplete
             Exit Sub
         End If
         ' The button stays disabled while a generator runs synchronously on the UI thread. The
-        ' blank generator catches its own exceptions, so the re-enable after it is always reached.
+        ' blank generator catches what its build and save throw, so the re-enable after it is reached.
         btnDownload.Enabled = False
         ' The choice is matched by exact item text, so these strings must stay identical to the
         ' items set in the designer.
