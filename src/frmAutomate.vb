@@ -86,7 +86,7 @@ Partial Public Class frmAutomate
             Dim ExWSPFMS As Microsoft.Office.Interop.Excel.Worksheet = ExWBPFMS.Worksheets("Sheet1")
 
             ' Rows 1 to 3 of Sheet1 are rewritten as the header on every run. Every
-            ' Cells(SchoolName, n) call below relies on this column order: D is 4, E is 5, AU
+            ' Cells(SchoolRow, n) call below relies on this column order: D is 4, E is 5, AU
             ' is 47 and BI is 61.
             With ExWSPFMS
                 .Range("A1:A3").MergeCells = True
@@ -335,7 +335,7 @@ Partial Public Class frmAutomate
                         Exit For
                     Else
                         'Find the School in the OFFLINE ATTENDANCE Sheet of PFMS
-                        Dim dise, SchoolName As Long
+                        Dim dise, SchoolRow As Long
                         ' Yr_Data column 112 holds the Dise code, which is trimmed and cut to
                         ' a whole number before the lookup in Sheet1 column C.
                         dise = Int(Trim(ExWS.Cells(row, 112).value))
@@ -372,13 +372,12 @@ Partial Public Class frmAutomate
                             End If
                         End If
 
-                        ' SchoolName holds the Sheet1 row of the matched school, not a name;
-                        ' every Sheet1 read and write for this school goes through it.
-                        SchoolName = (rng.Row)
+                        ' Every Sheet1 read and write for this school goes through its row.
+                        SchoolRow = rng.Row
                         mystr = ExWS.Cells(row, 6).value
 
                         'Check the "Financial Year" and "Month" of xls file and pfms portal
-                        If ExWSPFMS.Cells(SchoolName, 4).value <> Mid(ExWS.Cells(row, 12).value, 4, 9) Then
+                        If ExWSPFMS.Cells(SchoolRow, 4).value <> Mid(ExWS.Cells(row, 12).value, 4, 9) Then
                             ' Characters 4 to 12 of Yr_Data column 12 must equal Sheet1 column
                             ' D: a cell whose 4th to 12th characters are 2021-2022 matches D =
                             ' 2021-2022. Either answer overwrites D with the Yr_Data year. Yes
@@ -389,14 +388,14 @@ Partial Public Class frmAutomate
                             If ResStr = vbYes Then
                                 bool = False
                                 str2 = "Financial Year Does not matched."
-                                ExWSPFMS.Cells(SchoolName, 4).value = Mid(ExWS.Cells(row, 12).value, 4, 9)
+                                ExWSPFMS.Cells(SchoolRow, 4).value = Mid(ExWS.Cells(row, 12).value, 4, 9)
                                 GoTo ProcessNext
                             Else
-                                ExWSPFMS.Cells(SchoolName, 47).value = "Financial Year Does not matched." & vbCrLf & Mid(ExWS.Cells(row, 12).value, 4, 9)
-                                ExWSPFMS.Cells(SchoolName, 4).value = Mid(ExWS.Cells(row, 12).value, 4, 9)
+                                ExWSPFMS.Cells(SchoolRow, 47).value = "Financial Year Does not matched." & vbCrLf & Mid(ExWS.Cells(row, 12).value, 4, 9)
+                                ExWSPFMS.Cells(SchoolRow, 4).value = Mid(ExWS.Cells(row, 12).value, 4, 9)
                                 GoTo ProcessProper
                             End If
-                        ElseIf Microsoft.VisualBasic.Right(ExWS.Cells(row, 13).value, 3).ToLower <> Microsoft.VisualBasic.Left(ExWSPFMS.Cells(SchoolName, 5).value, 3).ToLower Then
+                        ElseIf Microsoft.VisualBasic.Right(ExWS.Cells(row, 13).value, 3).ToLower <> Microsoft.VisualBasic.Left(ExWSPFMS.Cells(SchoolRow, 5).value, 3).ToLower Then
                             ' The last three characters of Yr_Data column 13 must equal the
                             ' first three of Sheet1 column E, ignoring case, so "Jan" or
                             ' "January" both match a value ending in "JAN". On a mismatch the
@@ -411,7 +410,7 @@ Partial Public Class frmAutomate
                             ' skipped.
                             row -= 1
                             wsLastRow -= 1
-                            ExWSPFMS.Cells(SchoolName, 47).value = str2
+                            ExWSPFMS.Cells(SchoolRow, 47).value = str2
                         Else
                             ' Yr_Data is protected, so each change to columns 1 and 6 is
                             ' wrapped in Unprotect and Protect with the same password. Without
@@ -429,19 +428,19 @@ Partial Public Class frmAutomate
                                 ' Yr_Data column 8 must match one of three exact category
                                 ' strings. For this one, columns 9, 27, 48, 60 and 10, 31, 52,
                                 ' 64 go to Sheet1 AX to BA and BB to BE.
-                                ExWSPFMS.Cells(SchoolName, 50).value = ExWS.Cells(row, 9).value
-                                ExWSPFMS.Cells(SchoolName, 51).value = ExWS.Cells(row, 27).value
-                                ExWSPFMS.Cells(SchoolName, 52).value = ExWS.Cells(row, 48).value
-                                ExWSPFMS.Cells(SchoolName, 53).value = ExWS.Cells(row, 60).value
-                                ExWSPFMS.Cells(SchoolName, 54).value = ExWS.Cells(row, 10).value
-                                ExWSPFMS.Cells(SchoolName, 55).value = ExWS.Cells(row, 31).value
-                                ExWSPFMS.Cells(SchoolName, 56).value = ExWS.Cells(row, 52).value
-                                ExWSPFMS.Cells(SchoolName, 57).value = ExWS.Cells(row, 64).value
+                                ExWSPFMS.Cells(SchoolRow, 50).value = ExWS.Cells(row, 9).value
+                                ExWSPFMS.Cells(SchoolRow, 51).value = ExWS.Cells(row, 27).value
+                                ExWSPFMS.Cells(SchoolRow, 52).value = ExWS.Cells(row, 48).value
+                                ExWSPFMS.Cells(SchoolRow, 53).value = ExWS.Cells(row, 60).value
+                                ExWSPFMS.Cells(SchoolRow, 54).value = ExWS.Cells(row, 10).value
+                                ExWSPFMS.Cells(SchoolRow, 55).value = ExWS.Cells(row, 31).value
+                                ExWSPFMS.Cells(SchoolRow, 56).value = ExWS.Cells(row, 52).value
+                                ExWSPFMS.Cells(SchoolRow, 57).value = ExWS.Cells(row, 64).value
 
-                                ExWS.Cells(row, 15).value = ExWSPFMS.Cells(SchoolName, 50).value
+                                ExWS.Cells(row, 15).value = ExWSPFMS.Cells(SchoolRow, 50).value
                                 ' Bal Vatika days and meals (Yr_Data 16 to 18) are set to 0
                                 ' when Sheet1 column J, the Bal Vatika meals, is 0.
-                                If ExWSPFMS.Cells(SchoolName, 10).value = 0 Then
+                                If ExWSPFMS.Cells(SchoolRow, 10).value = 0 Then
                                     ExWS.Cells(row, 16).value = 0
                                     ExWS.Cells(row, 17).value = 0
                                     ExWS.Cells(row, 18).value = 0
@@ -449,114 +448,114 @@ Partial Public Class frmAutomate
                                     ' School days above 31 are reported and noted in the
                                     ' remark but not copied, and the school is still
                                     ' processed.
-                                    If ExWSPFMS.Cells(SchoolName, 6).value > 31 Then
+                                    If ExWSPFMS.Cells(SchoolRow, 6).value > 31 Then
                                         MsgBox("School= " & mystr & vbCrLf & "No. of School days During Month can not be greater than 31", MsgBoxStyle.Critical)
                                         str2 = str2 + "School days is greater than 31,"
                                     Else
-                                        ExWS.Cells(row, 16).value = ExWSPFMS.Cells(SchoolName, 6).value
+                                        ExWS.Cells(row, 16).value = ExWSPFMS.Cells(SchoolRow, 6).value
                                     End If
 
                                     ' A blank cell compares as 0, so it passes the > -1 test
                                     ' and 0 is copied; only a negative value brings up the
                                     ' "enter first" message. Days served above the month's
                                     ' school days are reported and not copied.
-                                    If ExWSPFMS.Cells(SchoolName, 6).value > -1 Then
-                                        If ExWSPFMS.Cells(SchoolName, 7).value > ExWSPFMS.Cells(SchoolName, 6).value Then
+                                    If ExWSPFMS.Cells(SchoolRow, 6).value > -1 Then
+                                        If ExWSPFMS.Cells(SchoolRow, 7).value > ExWSPFMS.Cells(SchoolRow, 6).value Then
                                             MsgBox("School= " & mystr & vbCrLf & "Actual No of Days MDM served can not be greater than No. of School days During Month", MsgBoxStyle.Critical)
                                             str2 = str2 + " Actual No of Days MDM served is greater than No. of School days During Month,"
                                         Else
-                                            ExWS.Cells(row, 17).value = ExWSPFMS.Cells(SchoolName, 7).value
+                                            ExWS.Cells(row, 17).value = ExWSPFMS.Cells(SchoolRow, 7).value
                                         End If
                                     Else
                                         MsgBox("School= " & mystr & vbCrLf & "Please enter ""No. of School days During Month"" first!", MsgBoxStyle.Critical)
                                     End If
 
-                                    If ExWSPFMS.Cells(SchoolName, 10).value > -1 Then
-                                        ExWS.Cells(row, 18).value = ExWSPFMS.Cells(SchoolName, 10).value
+                                    If ExWSPFMS.Cells(SchoolRow, 10).value > -1 Then
+                                        ExWS.Cells(row, 18).value = ExWSPFMS.Cells(SchoolRow, 10).value
                                     Else
                                         MsgBox("School= " & mystr & vbCrLf & "Please enter ""Total Meals Served During the Month in Balvatika", MsgBoxStyle.Critical)
                                         str2 = str2 + " Please enter Total Meals Served During the Month in Balvatika,"
                                     End If
                                 End If
 
-                                ExWS.Cells(row, 19).value = ExWSPFMS.Cells(SchoolName, 54).value
+                                ExWS.Cells(row, 19).value = ExWSPFMS.Cells(SchoolRow, 54).value
 
                                 ' The same day count goes to the Primary day column 20; a
                                 ' value above 31 is skipped here without a message.
-                                If ExWSPFMS.Cells(SchoolName, 6).value > -1 Then
-                                    If ExWSPFMS.Cells(SchoolName, 6).value > 31 Then
+                                If ExWSPFMS.Cells(SchoolRow, 6).value > -1 Then
+                                    If ExWSPFMS.Cells(SchoolRow, 6).value > 31 Then
                                     Else
-                                        ExWS.Cells(row, 20).value = ExWSPFMS.Cells(SchoolName, 6).value
+                                        ExWS.Cells(row, 20).value = ExWSPFMS.Cells(SchoolRow, 6).value
                                     End If
                                 End If
 
-                                If ExWSPFMS.Cells(SchoolName, 8).value > -1 Then
-                                    If ExWSPFMS.Cells(SchoolName, 8).value > ExWSPFMS.Cells(SchoolName, 6).value Then
+                                If ExWSPFMS.Cells(SchoolRow, 8).value > -1 Then
+                                    If ExWSPFMS.Cells(SchoolRow, 8).value > ExWSPFMS.Cells(SchoolRow, 6).value Then
                                     Else
-                                        ExWS.Cells(row, 21).value = ExWSPFMS.Cells(SchoolName, 8).value
+                                        ExWS.Cells(row, 21).value = ExWSPFMS.Cells(SchoolRow, 8).value
                                     End If
                                 End If
 
-                                If ExWSPFMS.Cells(SchoolName, 11).value > -1 Then
-                                    ExWS.Cells(row, 22).value = ExWSPFMS.Cells(SchoolName, 11).value
+                                If ExWSPFMS.Cells(SchoolRow, 11).value > -1 Then
+                                    ExWS.Cells(row, 22).value = ExWSPFMS.Cells(SchoolRow, 11).value
                                 Else
                                     MsgBox("School= " & mystr & vbCrLf & "Please enter ""Total Meals Served During the Month in Primary", MsgBoxStyle.Critical)
                                 End If
                                 'End of Meal Service
 
                                 'Fetching from Cooking Cost From OFFLINE ATTENDANCE Sheet to PFMS Sheet
-                                ExWS.Cells(row, 28).value = ExWSPFMS.Cells(SchoolName, 13).value
-                                ExWS.Cells(row, 29).value = ExWSPFMS.Cells(SchoolName, 14).value
+                                ExWS.Cells(row, 28).value = ExWSPFMS.Cells(SchoolRow, 13).value
+                                ExWS.Cells(row, 29).value = ExWSPFMS.Cells(SchoolRow, 14).value
 
                                 'Fetching from Wheet From OFFLINE ATTENDANCE Sheet to PFMS Sheet
-                                ExWS.Cells(row, 32).value = ExWSPFMS.Cells(SchoolName, 15).value
-                                ExWS.Cells(row, 33).value = ExWSPFMS.Cells(SchoolName, 16).value
+                                ExWS.Cells(row, 32).value = ExWSPFMS.Cells(SchoolRow, 15).value
+                                ExWS.Cells(row, 33).value = ExWSPFMS.Cells(SchoolRow, 16).value
 
-                                ExWS.Cells(row, 49).value = ExWSPFMS.Cells(SchoolName, 24).value
-                                ExWS.Cells(row, 50).value = ExWSPFMS.Cells(SchoolName, 25).value
+                                ExWS.Cells(row, 49).value = ExWSPFMS.Cells(SchoolRow, 24).value
+                                ExWS.Cells(row, 50).value = ExWSPFMS.Cells(SchoolRow, 25).value
 
-                                ExWS.Cells(row, 53).value = ExWSPFMS.Cells(SchoolName, 26).value
-                                ExWS.Cells(row, 54).value = ExWSPFMS.Cells(SchoolName, 27).value
+                                ExWS.Cells(row, 53).value = ExWSPFMS.Cells(SchoolRow, 26).value
+                                ExWS.Cells(row, 54).value = ExWSPFMS.Cells(SchoolRow, 27).value
 
-                                ExWS.Cells(row, 61).value = ExWSPFMS.Cells(SchoolName, 30).value
-                                ExWS.Cells(row, 62).value = ExWSPFMS.Cells(SchoolName, 31).value
+                                ExWS.Cells(row, 61).value = ExWSPFMS.Cells(SchoolRow, 30).value
+                                ExWS.Cells(row, 62).value = ExWSPFMS.Cells(SchoolRow, 31).value
 
-                                ExWS.Cells(row, 65).value = ExWSPFMS.Cells(SchoolName, 32).value
-                                ExWS.Cells(row, 66).value = ExWSPFMS.Cells(SchoolName, 33).value
+                                ExWS.Cells(row, 65).value = ExWSPFMS.Cells(SchoolRow, 32).value
+                                ExWS.Cells(row, 66).value = ExWSPFMS.Cells(SchoolRow, 33).value
 
                                 ' The remark collects each problem message in turn and ends
                                 ' with "ok".
                                 str2 = str2 + " ok"
-                                ExWSPFMS.Cells(SchoolName, 47).value = str2
+                                ExWSPFMS.Cells(SchoolRow, 47).value = str2
 
                             ElseIf ExWS.Cells(row, 8).Value = "2|UPri" Then
                                 '----------------------------Verifying the Upper Primary Category Data ----------------------------------------------------
-                                ExWSPFMS.Cells(SchoolName, 58).value = ExWS.Cells(row, 11).value
-                                ExWSPFMS.Cells(SchoolName, 59).value = ExWS.Cells(row, 35).value
-                                ExWSPFMS.Cells(SchoolName, 60).value = ExWS.Cells(row, 56).value
-                                ExWSPFMS.Cells(SchoolName, 61).value = ExWS.Cells(row, 68).value
+                                ExWSPFMS.Cells(SchoolRow, 58).value = ExWS.Cells(row, 11).value
+                                ExWSPFMS.Cells(SchoolRow, 59).value = ExWS.Cells(row, 35).value
+                                ExWSPFMS.Cells(SchoolRow, 60).value = ExWS.Cells(row, 56).value
+                                ExWSPFMS.Cells(SchoolRow, 61).value = ExWS.Cells(row, 68).value
 
-                                ExWS.Cells(row, 23).value = ExWSPFMS.Cells(SchoolName, 58).value
+                                ExWS.Cells(row, 23).value = ExWSPFMS.Cells(SchoolRow, 58).value
 
-                                If ExWSPFMS.Cells(SchoolName, 6).value > -1 Then
-                                    If ExWSPFMS.Cells(SchoolName, 6).value > 31 Then
+                                If ExWSPFMS.Cells(SchoolRow, 6).value > -1 Then
+                                    If ExWSPFMS.Cells(SchoolRow, 6).value > 31 Then
                                         MsgBox("School= " & mystr & vbCrLf & "No. of School days During Month can not be greater than 31")
                                     Else
-                                        ExWS.Cells(row, 24).value = ExWSPFMS.Cells(SchoolName, 6).value
+                                        ExWS.Cells(row, 24).value = ExWSPFMS.Cells(SchoolRow, 6).value
                                     End If
                                 End If
 
-                                If ExWSPFMS.Cells(SchoolName, 9).value > -1 Then
-                                    If ExWSPFMS.Cells(SchoolName, 9).value > ExWSPFMS.Cells(SchoolName, 6).value Then
+                                If ExWSPFMS.Cells(SchoolRow, 9).value > -1 Then
+                                    If ExWSPFMS.Cells(SchoolRow, 9).value > ExWSPFMS.Cells(SchoolRow, 6).value Then
                                         MsgBox("School= " & mystr & vbCrLf & "Actual No of Days MDM served can not be greater than No. of School days During Month in Upper Primary ", MsgBoxStyle.Critical)
                                     Else
-                                        ExWS.Cells(row, 25).value = ExWSPFMS.Cells(SchoolName, 9).value
+                                        ExWS.Cells(row, 25).value = ExWSPFMS.Cells(SchoolRow, 9).value
                                     End If
                                 End If
 
                                 ' Only a negative Upper Primary meal count is refused; 0 or
                                 ' blank passes.
-                                If ExWSPFMS.Cells(SchoolName, 12).value < 0 Then
+                                If ExWSPFMS.Cells(SchoolRow, 12).value < 0 Then
                                     MsgBox("School= " & mystr & vbCrLf & "Please enter ""Total Meals Served During the Month in Upper Primary", MsgBoxStyle.Critical)
                                 Else
                                     ' In this category the Upper Primary totals combine both
@@ -565,66 +564,66 @@ Partial Public Class frmAutomate
                                     ' Upper Primary received and spent columns the same way.
                                     ' CDbl makes this an arithmetic sum in which a blank
                                     ' counts as 0.
-                                    ExWS.Cells(row, 26).value = CDbl(ExWSPFMS.Cells(SchoolName, 11).value) + CDbl(ExWSPFMS.Cells(SchoolName, 12).value)
+                                    ExWS.Cells(row, 26).value = CDbl(ExWSPFMS.Cells(SchoolRow, 11).value) + CDbl(ExWSPFMS.Cells(SchoolRow, 12).value)
                                 End If
 
-                                ExWS.Cells(row, 36).value = CDbl(ExWSPFMS.Cells(SchoolName, 15).value) + CDbl(ExWSPFMS.Cells(SchoolName, 17).value)
-                                ExWS.Cells(row, 37).value = CDbl(ExWSPFMS.Cells(SchoolName, 16).value) + CDbl(ExWSPFMS.Cells(SchoolName, 18).value)
+                                ExWS.Cells(row, 36).value = CDbl(ExWSPFMS.Cells(SchoolRow, 15).value) + CDbl(ExWSPFMS.Cells(SchoolRow, 17).value)
+                                ExWS.Cells(row, 37).value = CDbl(ExWSPFMS.Cells(SchoolRow, 16).value) + CDbl(ExWSPFMS.Cells(SchoolRow, 18).value)
 
-                                ExWS.Cells(row, 57).value = CDbl(ExWSPFMS.Cells(SchoolName, 26).value) + CDbl(ExWSPFMS.Cells(SchoolName, 28).value)
-                                ExWS.Cells(row, 58).value = CDbl(ExWSPFMS.Cells(SchoolName, 27).value) + CDbl(ExWSPFMS.Cells(SchoolName, 29).value)
+                                ExWS.Cells(row, 57).value = CDbl(ExWSPFMS.Cells(SchoolRow, 26).value) + CDbl(ExWSPFMS.Cells(SchoolRow, 28).value)
+                                ExWS.Cells(row, 58).value = CDbl(ExWSPFMS.Cells(SchoolRow, 27).value) + CDbl(ExWSPFMS.Cells(SchoolRow, 29).value)
 
-                                ExWS.Cells(row, 69).value = CDbl(ExWSPFMS.Cells(SchoolName, 32).value) + CDbl(ExWSPFMS.Cells(SchoolName, 34).value)
-                                ExWS.Cells(row, 70).value = CDbl(ExWSPFMS.Cells(SchoolName, 33).value) + CDbl(ExWSPFMS.Cells(SchoolName, 35).value)
+                                ExWS.Cells(row, 69).value = CDbl(ExWSPFMS.Cells(SchoolRow, 32).value) + CDbl(ExWSPFMS.Cells(SchoolRow, 34).value)
+                                ExWS.Cells(row, 70).value = CDbl(ExWSPFMS.Cells(SchoolRow, 33).value) + CDbl(ExWSPFMS.Cells(SchoolRow, 35).value)
 
                                 str2 = str2 + ", ok"
-                                ExWSPFMS.Cells(SchoolName, 47).value = str2
+                                ExWSPFMS.Cells(SchoolRow, 47).value = str2
 
                             ElseIf ExWS.Cells(row, 8).Value = "50|Pri with UPri" Then
                                 '----------------------------Verifying both Primary and Upper Primary Category---------------------------------------
-                                ExWSPFMS.Cells(SchoolName, 50).value = ExWS.Cells(row, 9).value
-                                ExWSPFMS.Cells(SchoolName, 51).value = ExWS.Cells(row, 27).value
-                                ExWSPFMS.Cells(SchoolName, 52).value = ExWS.Cells(row, 48).value
-                                ExWSPFMS.Cells(SchoolName, 53).value = ExWS.Cells(row, 60).value
+                                ExWSPFMS.Cells(SchoolRow, 50).value = ExWS.Cells(row, 9).value
+                                ExWSPFMS.Cells(SchoolRow, 51).value = ExWS.Cells(row, 27).value
+                                ExWSPFMS.Cells(SchoolRow, 52).value = ExWS.Cells(row, 48).value
+                                ExWSPFMS.Cells(SchoolRow, 53).value = ExWS.Cells(row, 60).value
 
-                                ExWSPFMS.Cells(SchoolName, 54).value = ExWS.Cells(row, 10).value
-                                ExWSPFMS.Cells(SchoolName, 55).value = ExWS.Cells(row, 31).value
-                                ExWSPFMS.Cells(SchoolName, 56).value = ExWS.Cells(row, 52).value
-                                ExWSPFMS.Cells(SchoolName, 57).value = ExWS.Cells(row, 64).value
+                                ExWSPFMS.Cells(SchoolRow, 54).value = ExWS.Cells(row, 10).value
+                                ExWSPFMS.Cells(SchoolRow, 55).value = ExWS.Cells(row, 31).value
+                                ExWSPFMS.Cells(SchoolRow, 56).value = ExWS.Cells(row, 52).value
+                                ExWSPFMS.Cells(SchoolRow, 57).value = ExWS.Cells(row, 64).value
 
-                                ExWSPFMS.Cells(SchoolName, 58).value = ExWS.Cells(row, 11).value
-                                ExWSPFMS.Cells(SchoolName, 59).value = ExWS.Cells(row, 35).value
-                                ExWSPFMS.Cells(SchoolName, 60).value = ExWS.Cells(row, 56).value
-                                ExWSPFMS.Cells(SchoolName, 61).value = ExWS.Cells(row, 68).value
+                                ExWSPFMS.Cells(SchoolRow, 58).value = ExWS.Cells(row, 11).value
+                                ExWSPFMS.Cells(SchoolRow, 59).value = ExWS.Cells(row, 35).value
+                                ExWSPFMS.Cells(SchoolRow, 60).value = ExWS.Cells(row, 56).value
+                                ExWSPFMS.Cells(SchoolRow, 61).value = ExWS.Cells(row, 68).value
 
-                                ExWS.Cells(row, 15).value = ExWSPFMS.Cells(SchoolName, 50).value
+                                ExWS.Cells(row, 15).value = ExWSPFMS.Cells(SchoolRow, 50).value
                                 ' In the combined category the Bal Vatika days and meals are
                                 ' zeroed when Sheet1 column H, the Primary days served, is
                                 ' below 1.
-                                If ExWSPFMS.Cells(SchoolName, 8).value < 1 Then
+                                If ExWSPFMS.Cells(SchoolRow, 8).value < 1 Then
                                     ExWS.Cells(row, 16).value = 0
                                     ExWS.Cells(row, 17).value = 0
                                     ExWS.Cells(row, 18).value = 0
                                 Else
-                                    If ExWSPFMS.Cells(SchoolName, 6).value > 31 Then
+                                    If ExWSPFMS.Cells(SchoolRow, 6).value > 31 Then
                                         MsgBox("School= " & mystr & vbCrLf & "No. of School days During Month can not be greater than 31", MsgBoxStyle.Critical)
                                         str2 = str2 + ", School days is greater than 31"
                                     Else
-                                        ExWS.Cells(row, 16).value = ExWSPFMS.Cells(SchoolName, 6).value
+                                        ExWS.Cells(row, 16).value = ExWSPFMS.Cells(SchoolRow, 6).value
                                     End If
 
-                                    If ExWSPFMS.Cells(SchoolName, 6).value > -1 Then
-                                        If ExWSPFMS.Cells(SchoolName, 7).value > ExWSPFMS.Cells(SchoolName, 6).value Then
+                                    If ExWSPFMS.Cells(SchoolRow, 6).value > -1 Then
+                                        If ExWSPFMS.Cells(SchoolRow, 7).value > ExWSPFMS.Cells(SchoolRow, 6).value Then
                                             MsgBox("School= " & mystr & vbCrLf & "Actual No of Days MDM served can not be greater than No. of School days During Month", MsgBoxStyle.Critical)
                                             str2 = str2 + ", Actual No of Days MDM served is greater than No. of School days During Month"
                                         Else
-                                            ExWS.Cells(row, 17).value = ExWSPFMS.Cells(SchoolName, 7).value
+                                            ExWS.Cells(row, 17).value = ExWSPFMS.Cells(SchoolRow, 7).value
                                         End If
                                     Else
                                         MsgBox("School= " & mystr & vbCrLf & "Please enter ""No. of School days During Month"" first!", MsgBoxStyle.Critical)
                                     End If
-                                    If ExWSPFMS.Cells(SchoolName, 10).value > -1 Then
-                                        ExWS.Cells(row, 18).value = ExWSPFMS.Cells(SchoolName, 10).value
+                                    If ExWSPFMS.Cells(SchoolRow, 10).value > -1 Then
+                                        ExWS.Cells(row, 18).value = ExWSPFMS.Cells(SchoolRow, 10).value
                                     Else
                                         MsgBox("School= " & mystr & vbCrLf & "Please enter ""Total Meals Served During the Month in Balvatika", MsgBoxStyle.Critical)
                                         str2 = str2 + ", Please enter Total Meals Served During the Month in Balvatika"
@@ -632,113 +631,113 @@ Partial Public Class frmAutomate
                                 End If
                                 'End of Meal Service
 
-                                ExWS.Cells(row, 19).value = ExWSPFMS.Cells(SchoolName, 54).value
+                                ExWS.Cells(row, 19).value = ExWSPFMS.Cells(SchoolRow, 54).value
 
-                                If ExWSPFMS.Cells(SchoolName, 6).value > -1 Then
-                                    If ExWSPFMS.Cells(SchoolName, 6).value > 31 Then
+                                If ExWSPFMS.Cells(SchoolRow, 6).value > -1 Then
+                                    If ExWSPFMS.Cells(SchoolRow, 6).value > 31 Then
                                     Else
-                                        ExWS.Cells(row, 20).value = ExWSPFMS.Cells(SchoolName, 6).value
+                                        ExWS.Cells(row, 20).value = ExWSPFMS.Cells(SchoolRow, 6).value
                                     End If
                                 End If
 
-                                If ExWSPFMS.Cells(SchoolName, 8).value > -1 Then
-                                    If ExWSPFMS.Cells(SchoolName, 8).value > ExWSPFMS.Cells(SchoolName, 6).value Then
+                                If ExWSPFMS.Cells(SchoolRow, 8).value > -1 Then
+                                    If ExWSPFMS.Cells(SchoolRow, 8).value > ExWSPFMS.Cells(SchoolRow, 6).value Then
                                     Else
-                                        ExWS.Cells(row, 21).value = ExWSPFMS.Cells(SchoolName, 8).value
+                                        ExWS.Cells(row, 21).value = ExWSPFMS.Cells(SchoolRow, 8).value
                                     End If
                                 End If
 
-                                If ExWSPFMS.Cells(SchoolName, 11).value > -1 Then
-                                    ExWS.Cells(row, 22).value = ExWSPFMS.Cells(SchoolName, 11).value
+                                If ExWSPFMS.Cells(SchoolRow, 11).value > -1 Then
+                                    ExWS.Cells(row, 22).value = ExWSPFMS.Cells(SchoolRow, 11).value
                                 Else
                                     MsgBox("School= " & mystr & vbCrLf & "Please enter ""Total Meals Served During the Month in Primary", MsgBoxStyle.Critical)
                                 End If
 
-                                ExWS.Cells(row, 23).value = ExWSPFMS.Cells(SchoolName, 58).value
+                                ExWS.Cells(row, 23).value = ExWSPFMS.Cells(SchoolRow, 58).value
 
-                                If ExWSPFMS.Cells(SchoolName, 6).value > -1 Then
-                                    If ExWSPFMS.Cells(SchoolName, 6).value > 31 Then
+                                If ExWSPFMS.Cells(SchoolRow, 6).value > -1 Then
+                                    If ExWSPFMS.Cells(SchoolRow, 6).value > 31 Then
                                     Else
-                                        ExWS.Cells(row, 24).value = ExWSPFMS.Cells(SchoolName, 6).value
+                                        ExWS.Cells(row, 24).value = ExWSPFMS.Cells(SchoolRow, 6).value
                                     End If
                                 End If
 
-                                If ExWSPFMS.Cells(SchoolName, 9).value > -1 Then
-                                    If ExWSPFMS.Cells(SchoolName, 9).value > ExWSPFMS.Cells(SchoolName, 6).value Then
+                                If ExWSPFMS.Cells(SchoolRow, 9).value > -1 Then
+                                    If ExWSPFMS.Cells(SchoolRow, 9).value > ExWSPFMS.Cells(SchoolRow, 6).value Then
                                     Else
-                                        ExWS.Cells(row, 25).value = ExWSPFMS.Cells(SchoolName, 9).value
+                                        ExWS.Cells(row, 25).value = ExWSPFMS.Cells(SchoolRow, 9).value
                                     End If
                                 End If
 
-                                If ExWSPFMS.Cells(SchoolName, 12).value > -1 Then
+                                If ExWSPFMS.Cells(SchoolRow, 12).value > -1 Then
                                     ' Unlike the "2|UPri" branch, Upper Primary meals here
                                     ' take only Sheet1 column L, and each stock column is
                                     ' copied straight across rather than summed.
-                                    ExWS.Cells(row, 26).value = CDbl(ExWSPFMS.Cells(SchoolName, 12).value)
+                                    ExWS.Cells(row, 26).value = CDbl(ExWSPFMS.Cells(SchoolRow, 12).value)
                                 Else
                                 End If
                                 'End of Meal Service
 
                                 'Fetching from Cooking Cost From OFFLINE ATTENDANCE Sheet to PFMS Sheet
-                                ExWS.Cells(row, 28).value = ExWSPFMS.Cells(SchoolName, 13).value
-                                ExWS.Cells(row, 29).value = ExWSPFMS.Cells(SchoolName, 14).value
+                                ExWS.Cells(row, 28).value = ExWSPFMS.Cells(SchoolRow, 13).value
+                                ExWS.Cells(row, 29).value = ExWSPFMS.Cells(SchoolRow, 14).value
 
                                 'Fetching from Wheet From OFFLINE ATTENDANCE Sheet to PFMS Sheet
-                                ExWS.Cells(row, 32).value = ExWSPFMS.Cells(SchoolName, 15).value
-                                ExWS.Cells(row, 33).value = ExWSPFMS.Cells(SchoolName, 16).value
+                                ExWS.Cells(row, 32).value = ExWSPFMS.Cells(SchoolRow, 15).value
+                                ExWS.Cells(row, 33).value = ExWSPFMS.Cells(SchoolRow, 16).value
 
-                                ExWS.Cells(row, 36).value = ExWSPFMS.Cells(SchoolName, 17).value
-                                ExWS.Cells(row, 37).value = ExWSPFMS.Cells(SchoolName, 18).value
+                                ExWS.Cells(row, 36).value = ExWSPFMS.Cells(SchoolRow, 17).value
+                                ExWS.Cells(row, 37).value = ExWSPFMS.Cells(SchoolRow, 18).value
 
-                                ExWS.Cells(row, 49).value = ExWSPFMS.Cells(SchoolName, 24).value
-                                ExWS.Cells(row, 50).value = ExWSPFMS.Cells(SchoolName, 25).value
+                                ExWS.Cells(row, 49).value = ExWSPFMS.Cells(SchoolRow, 24).value
+                                ExWS.Cells(row, 50).value = ExWSPFMS.Cells(SchoolRow, 25).value
 
-                                ExWS.Cells(row, 53).value = ExWSPFMS.Cells(SchoolName, 26).value
-                                ExWS.Cells(row, 54).value = ExWSPFMS.Cells(SchoolName, 27).value
+                                ExWS.Cells(row, 53).value = ExWSPFMS.Cells(SchoolRow, 26).value
+                                ExWS.Cells(row, 54).value = ExWSPFMS.Cells(SchoolRow, 27).value
 
-                                ExWS.Cells(row, 57).value = ExWSPFMS.Cells(SchoolName, 28).value
-                                ExWS.Cells(row, 58).value = ExWSPFMS.Cells(SchoolName, 29).value
+                                ExWS.Cells(row, 57).value = ExWSPFMS.Cells(SchoolRow, 28).value
+                                ExWS.Cells(row, 58).value = ExWSPFMS.Cells(SchoolRow, 29).value
 
-                                ExWS.Cells(row, 61).value = ExWSPFMS.Cells(SchoolName, 30).value
-                                ExWS.Cells(row, 62).value = ExWSPFMS.Cells(SchoolName, 31).value
+                                ExWS.Cells(row, 61).value = ExWSPFMS.Cells(SchoolRow, 30).value
+                                ExWS.Cells(row, 62).value = ExWSPFMS.Cells(SchoolRow, 31).value
 
-                                ExWS.Cells(row, 65).value = ExWSPFMS.Cells(SchoolName, 32).value
-                                ExWS.Cells(row, 66).value = ExWSPFMS.Cells(SchoolName, 33).value
+                                ExWS.Cells(row, 65).value = ExWSPFMS.Cells(SchoolRow, 32).value
+                                ExWS.Cells(row, 66).value = ExWSPFMS.Cells(SchoolRow, 33).value
 
-                                ExWS.Cells(row, 69).value = ExWSPFMS.Cells(SchoolName, 34).value
-                                ExWS.Cells(row, 70).value = ExWSPFMS.Cells(SchoolName, 35).value
+                                ExWS.Cells(row, 69).value = ExWSPFMS.Cells(SchoolRow, 34).value
+                                ExWS.Cells(row, 70).value = ExWSPFMS.Cells(SchoolRow, 35).value
 
                                 str2 = "ok"
-                                ExWSPFMS.Cells(SchoolName, 47).value = str2
+                                ExWSPFMS.Cells(SchoolRow, 47).value = str2
                             Else
                                 ' Any other category ends processing for this school only.
                                 ' bool is left as it is, so the macro can still run.
                                 MsgBox("Error Code : 102 (other Categoty)" & vbCrLf & "Please contact to the Administrator")
                                 str2 = "Other Category"
-                                ExWSPFMS.Cells(SchoolName, 47).value = str2
+                                ExWSPFMS.Cells(SchoolRow, 47).value = str2
                                 GoTo ProcessNext
                             End If
 
                             ' These values and everything below apply to every category; the
                             ' Other Category path jumps past them.
-                            ExWS.Cells(row, 39).value = ExWSPFMS.Cells(SchoolName, 19).value
-                            ExWS.Cells(row, 41).value = ExWSPFMS.Cells(SchoolName, 20).value
+                            ExWS.Cells(row, 39).value = ExWSPFMS.Cells(SchoolRow, 19).value
+                            ExWS.Cells(row, 41).value = ExWSPFMS.Cells(SchoolRow, 20).value
                             ' Column 42 filled here is also the amount spread across the cook
                             ' slots further down.
-                            ExWS.Cells(row, 42).value = ExWSPFMS.Cells(SchoolName, 21).value
-                            ExWS.Cells(row, 45).value = ExWSPFMS.Cells(SchoolName, 22).value
-                            ExWS.Cells(row, 46).value = ExWSPFMS.Cells(SchoolName, 23).value
+                            ExWS.Cells(row, 42).value = ExWSPFMS.Cells(SchoolRow, 21).value
+                            ExWS.Cells(row, 45).value = ExWSPFMS.Cells(SchoolRow, 22).value
+                            ExWS.Cells(row, 46).value = ExWSPFMS.Cells(SchoolRow, 23).value
 
                             ' Only "Yes", "YES" or "yes" count as an inspection and bring the
                             ' four counts across. Any other text, including blank or another
                             ' mix of cases, is written as "No" with the counts cleared.
-                            If (ExWSPFMS.Cells(SchoolName, 36).Value = "Yes" Or ExWSPFMS.Cells(SchoolName, 36).value = "YES" Or ExWSPFMS.Cells(SchoolName, 36).value = "yes") Then
+                            If (ExWSPFMS.Cells(SchoolRow, 36).Value = "Yes" Or ExWSPFMS.Cells(SchoolRow, 36).value = "YES" Or ExWSPFMS.Cells(SchoolRow, 36).value = "yes") Then
                                 ExWS.Cells(row, 72).value = "Yes" ' code is added to accept yes or no-for School Inspection
-                                ExWS.Cells(row, 73).value = ExWSPFMS.Cells(SchoolName, 37).value
-                                ExWS.Cells(row, 74).value = ExWSPFMS.Cells(SchoolName, 38).value
-                                ExWS.Cells(row, 75).value = ExWSPFMS.Cells(SchoolName, 39).value
-                                ExWS.Cells(row, 76).value = ExWSPFMS.Cells(SchoolName, 40).value
-                            ElseIf (ExWSPFMS.Cells(SchoolName, 36).Value = "No" Or ExWSPFMS.Cells(SchoolName, 36).value = "no" Or ExWSPFMS.Cells(SchoolName, 36).value = "NO") Then
+                                ExWS.Cells(row, 73).value = ExWSPFMS.Cells(SchoolRow, 37).value
+                                ExWS.Cells(row, 74).value = ExWSPFMS.Cells(SchoolRow, 38).value
+                                ExWS.Cells(row, 75).value = ExWSPFMS.Cells(SchoolRow, 39).value
+                                ExWS.Cells(row, 76).value = ExWSPFMS.Cells(SchoolRow, 40).value
+                            ElseIf (ExWSPFMS.Cells(SchoolRow, 36).Value = "No" Or ExWSPFMS.Cells(SchoolRow, 36).value = "no" Or ExWSPFMS.Cells(SchoolRow, 36).value = "NO") Then
                                 ExWS.Cells(row, 72).value = "No"
                                 ExWS.Cells(row, 73).value = ""
                                 ExWS.Cells(row, 74).value = ""
@@ -752,15 +751,15 @@ Partial Public Class frmAutomate
                                 ExWS.Cells(row, 76).value = ""
                             End If
 
-                            If ExWSPFMS.Cells(SchoolName, 41).value < -1 Then
+                            If ExWSPFMS.Cells(SchoolRow, 41).value < -1 Then
                             Else
-                                ExWS.Cells(row, 77).value = ExWSPFMS.Cells(SchoolName, 41).value
+                                ExWS.Cells(row, 77).value = ExWSPFMS.Cells(SchoolRow, 41).value
                             End If
 
-                            If ExWSPFMS.Cells(SchoolName, 42).value < -1 Then
-                                ExWS.Cells(row, 113).value = ExWSPFMS.Cells(SchoolName, 42).value
+                            If ExWSPFMS.Cells(SchoolRow, 42).value < -1 Then
+                                ExWS.Cells(row, 113).value = ExWSPFMS.Cells(SchoolRow, 42).value
                             Else
-                                ExWS.Cells(row, 113).value = ExWSPFMS.Cells(SchoolName, 42).value
+                                ExWS.Cells(row, 113).value = ExWSPFMS.Cells(SchoolRow, 42).value
                             End If
 
                             ' Enrolment is the sum of Yr_Data columns 9, 10 and 11 as whole
@@ -770,22 +769,22 @@ Partial Public Class frmAutomate
 
                             ' Values below -1 are reset to 0 in Sheet1 itself before the IFA
                             ' check.
-                            If ExWSPFMS.Cells(SchoolName, 43).value < -1 Then
-                                ExWSPFMS.Cells(SchoolName, 43).value = 0
+                            If ExWSPFMS.Cells(SchoolRow, 43).value < -1 Then
+                                ExWSPFMS.Cells(SchoolRow, 43).value = 0
                             End If
-                            If ExWSPFMS.Cells(SchoolName, 44).value < -1 Then
-                                ExWSPFMS.Cells(SchoolName, 44).value = 0
+                            If ExWSPFMS.Cells(SchoolRow, 44).value < -1 Then
+                                ExWSPFMS.Cells(SchoolRow, 44).value = 0
                             End If
 
-                            If ExWSPFMS.Cells(SchoolName, 43).value >= 0 And ExWSPFMS.Cells(SchoolName, 44).value >= 0 Then
-                                IFATotal = Int(ExWSPFMS.Cells(SchoolName, 43).value) + Int(ExWSPFMS.Cells(SchoolName, 44).value)
+                            If ExWSPFMS.Cells(SchoolRow, 43).value >= 0 And ExWSPFMS.Cells(SchoolRow, 44).value >= 0 Then
+                                IFATotal = Int(ExWSPFMS.Cells(SchoolRow, 43).value) + Int(ExWSPFMS.Cells(SchoolRow, 44).value)
                             Else
-                                ExWSPFMS.Cells(SchoolName, 43).value = 0
-                                ExWSPFMS.Cells(SchoolName, 44).value = 0
+                                ExWSPFMS.Cells(SchoolRow, 43).value = 0
+                                ExWSPFMS.Cells(SchoolRow, 44).value = 0
                             End If
 
                             'Verify the male female child data for IFA tablets
-                            If ExWSPFMS.Cells(SchoolName, 43).value + ExWSPFMS.Cells(SchoolName, 44).value > sum Then
+                            If ExWSPFMS.Cells(SchoolRow, 43).value + ExWSPFMS.Cells(SchoolRow, 44).value > sum Then
                                 ' If IFA boys plus girls exceed enrolment (e.g. 80 + 75 = 155
                                 ' against 150), the user is asked. Yes leaves both IFA cells
                                 ' in Yr_Data unwritten and blocks the macro; No stops the run.
@@ -798,14 +797,14 @@ Partial Public Class frmAutomate
                                     GoTo ProcessProper
                                 End If
                             Else
-                                ExWS.Cells(row, 114).value = ExWSPFMS.Cells(SchoolName, 43).value
-                                ExWS.Cells(row, 115).value = ExWSPFMS.Cells(SchoolName, 44).value
+                                ExWS.Cells(row, 114).value = ExWSPFMS.Cells(SchoolRow, 43).value
+                                ExWS.Cells(row, 115).value = ExWSPFMS.Cells(SchoolRow, 44).value
                             End If
 
                             ' Screened and referred counts follow the same rule: a value above
                             ' enrolment triggers a prompt, Yes leaves the cell unwritten and
                             ' blocks the macro, and No stops the run.
-                            If ExWSPFMS.Cells(SchoolName, 45).value > sum Then
+                            If ExWSPFMS.Cells(SchoolRow, 45).value > sum Then
                                 Dim str5 As String
                                 str5 = MsgBox("School= " & mystr & vbCrLf & "No. of children screened by mobile health (RBSK) team can not be greater than School Enrolment. Kindly Enter correct no. of Children. " & vbCrLf & "Would you like to continue?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical)
                                 If str5 = vbYes Then
@@ -814,10 +813,10 @@ Partial Public Class frmAutomate
                                     GoTo ProcessProper
                                 End If
                             Else
-                                ExWS.Cells(row, 116).value = ExWSPFMS.Cells(SchoolName, 45).value
+                                ExWS.Cells(row, 116).value = ExWSPFMS.Cells(SchoolRow, 45).value
                             End If
 
-                            If ExWSPFMS.Cells(SchoolName, 46).value > sum Then
+                            If ExWSPFMS.Cells(SchoolRow, 46).value > sum Then
                                 Dim str4 As String
                                 str4 = MsgBox("School= " & mystr & vbCrLf & "No. of children referred by mobile health (RBSK) team can not be greater than School Enrolment. Kindly Enter correct no. of Children. " & vbCrLf & "Would you like to continue?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical)
                                 If str4 = vbYes Then
@@ -826,7 +825,7 @@ Partial Public Class frmAutomate
                                     GoTo ProcessProper
                                 End If
                             Else
-                                ExWS.Cells(row, 117).value = ExWSPFMS.Cells(SchoolName, 46).value
+                                ExWS.Cells(row, 117).value = ExWSPFMS.Cells(SchoolRow, 46).value
                             End If
 
                             ' K ends as the number of the last cook slot that has text, not a
@@ -1176,8 +1175,8 @@ Partial Public Class frmAutomate
 
                             ' Opening balances flow the other way: Yr_Data columns 40 and 44
                             ' fill Sheet1 AV and AW.
-                            ExWSPFMS.Cells(SchoolName, 48).value = ExWS.Cells(row, 40).value
-                            ExWSPFMS.Cells(SchoolName, 49).value = ExWS.Cells(row, 44).value
+                            ExWSPFMS.Cells(SchoolRow, 48).value = ExWS.Cells(row, 40).value
+                            ExWSPFMS.Cells(SchoolRow, 49).value = ExWS.Cells(row, 44).value
                         End If
                     End If
 ProcessNext:
