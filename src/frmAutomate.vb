@@ -289,7 +289,7 @@ Partial Public Class frmAutomate
             Dim sum, IFATotal As Integer
             sum = 0
             IFATotal = 0
-            Dim mystr As String
+            Dim SchoolName As String
 
             '----------------------------------------------------------------------------------
             If frmPFMS.lblUserId.Text > 0 Then
@@ -374,7 +374,7 @@ Partial Public Class frmAutomate
 
                         ' Every Sheet1 read and write for this school goes through its row.
                         SchoolRow = rng.Row
-                        mystr = ExWS.Cells(row, 6).value
+                        SchoolName = ExWS.Cells(row, 6).value
 
                         'Check the "Financial Year" and "Month" of xls file and pfms portal
                         If ExWSPFMS.Cells(SchoolRow, 4).value <> Mid(ExWS.Cells(row, 12).value, 4, 9) Then
@@ -384,7 +384,7 @@ Partial Public Class frmAutomate
                             ' skips this school's figures and blocks the macro through bool; No
                             ' also writes the remark and stops the run.
                             Dim ResStr As String
-                            ResStr = MsgBox("School= " & mystr & vbCrLf & "Financial Year Does not matched." & vbCrLf & "Would you like to continue?", MsgBoxStyle.Information + MsgBoxStyle.YesNo)
+                            ResStr = MsgBox("School= " & SchoolName & vbCrLf & "Financial Year Does not matched." & vbCrLf & "Would you like to continue?", MsgBoxStyle.Information + MsgBoxStyle.YesNo)
                             If ResStr = vbYes Then
                                 bool = False
                                 str2 = "Financial Year Does not matched."
@@ -416,7 +416,7 @@ Partial Public Class frmAutomate
                             ' wrapped in Unprotect and Protect with the same password. Without
                             ' the Protect call the sheet would be saved unprotected.
                             ExWS.Unprotect(Protectpass)
-                            ExWS.Cells(row, 6).value = mystr.Replace("’", "")
+                            ExWS.Cells(row, 6).value = SchoolName.Replace("’", "")
                             ' Serials are rewritten from the row index (row 10 becomes 1), so
                             ' they stay continuous after deletions above.
                             ExWS.Cells(row, 1).value = (row - 9)
@@ -449,7 +449,7 @@ Partial Public Class frmAutomate
                                     ' remark but not copied, and the school is still
                                     ' processed.
                                     If ExWSPFMS.Cells(SchoolRow, 6).value > 31 Then
-                                        MsgBox("School= " & mystr & vbCrLf & "No. of School days During Month can not be greater than 31", MsgBoxStyle.Critical)
+                                        MsgBox("School= " & SchoolName & vbCrLf & "No. of School days During Month can not be greater than 31", MsgBoxStyle.Critical)
                                         str2 = str2 + "School days is greater than 31,"
                                     Else
                                         ExWS.Cells(row, 16).value = ExWSPFMS.Cells(SchoolRow, 6).value
@@ -461,19 +461,19 @@ Partial Public Class frmAutomate
                                     ' school days are reported and not copied.
                                     If ExWSPFMS.Cells(SchoolRow, 6).value > -1 Then
                                         If ExWSPFMS.Cells(SchoolRow, 7).value > ExWSPFMS.Cells(SchoolRow, 6).value Then
-                                            MsgBox("School= " & mystr & vbCrLf & "Actual No of Days MDM served can not be greater than No. of School days During Month", MsgBoxStyle.Critical)
+                                            MsgBox("School= " & SchoolName & vbCrLf & "Actual No of Days MDM served can not be greater than No. of School days During Month", MsgBoxStyle.Critical)
                                             str2 = str2 + " Actual No of Days MDM served is greater than No. of School days During Month,"
                                         Else
                                             ExWS.Cells(row, 17).value = ExWSPFMS.Cells(SchoolRow, 7).value
                                         End If
                                     Else
-                                        MsgBox("School= " & mystr & vbCrLf & "Please enter ""No. of School days During Month"" first!", MsgBoxStyle.Critical)
+                                        MsgBox("School= " & SchoolName & vbCrLf & "Please enter ""No. of School days During Month"" first!", MsgBoxStyle.Critical)
                                     End If
 
                                     If ExWSPFMS.Cells(SchoolRow, 10).value > -1 Then
                                         ExWS.Cells(row, 18).value = ExWSPFMS.Cells(SchoolRow, 10).value
                                     Else
-                                        MsgBox("School= " & mystr & vbCrLf & "Please enter ""Total Meals Served During the Month in Balvatika", MsgBoxStyle.Critical)
+                                        MsgBox("School= " & SchoolName & vbCrLf & "Please enter ""Total Meals Served During the Month in Balvatika", MsgBoxStyle.Critical)
                                         str2 = str2 + " Please enter Total Meals Served During the Month in Balvatika,"
                                     End If
                                 End If
@@ -499,7 +499,7 @@ Partial Public Class frmAutomate
                                 If ExWSPFMS.Cells(SchoolRow, 11).value > -1 Then
                                     ExWS.Cells(row, 22).value = ExWSPFMS.Cells(SchoolRow, 11).value
                                 Else
-                                    MsgBox("School= " & mystr & vbCrLf & "Please enter ""Total Meals Served During the Month in Primary", MsgBoxStyle.Critical)
+                                    MsgBox("School= " & SchoolName & vbCrLf & "Please enter ""Total Meals Served During the Month in Primary", MsgBoxStyle.Critical)
                                 End If
                                 'End of Meal Service
 
@@ -539,7 +539,7 @@ Partial Public Class frmAutomate
 
                                 If ExWSPFMS.Cells(SchoolRow, 6).value > -1 Then
                                     If ExWSPFMS.Cells(SchoolRow, 6).value > 31 Then
-                                        MsgBox("School= " & mystr & vbCrLf & "No. of School days During Month can not be greater than 31")
+                                        MsgBox("School= " & SchoolName & vbCrLf & "No. of School days During Month can not be greater than 31")
                                     Else
                                         ExWS.Cells(row, 24).value = ExWSPFMS.Cells(SchoolRow, 6).value
                                     End If
@@ -547,7 +547,7 @@ Partial Public Class frmAutomate
 
                                 If ExWSPFMS.Cells(SchoolRow, 9).value > -1 Then
                                     If ExWSPFMS.Cells(SchoolRow, 9).value > ExWSPFMS.Cells(SchoolRow, 6).value Then
-                                        MsgBox("School= " & mystr & vbCrLf & "Actual No of Days MDM served can not be greater than No. of School days During Month in Upper Primary ", MsgBoxStyle.Critical)
+                                        MsgBox("School= " & SchoolName & vbCrLf & "Actual No of Days MDM served can not be greater than No. of School days During Month in Upper Primary ", MsgBoxStyle.Critical)
                                     Else
                                         ExWS.Cells(row, 25).value = ExWSPFMS.Cells(SchoolRow, 9).value
                                     End If
@@ -556,7 +556,7 @@ Partial Public Class frmAutomate
                                 ' Only a negative Upper Primary meal count is refused; 0 or
                                 ' blank passes.
                                 If ExWSPFMS.Cells(SchoolRow, 12).value < 0 Then
-                                    MsgBox("School= " & mystr & vbCrLf & "Please enter ""Total Meals Served During the Month in Upper Primary", MsgBoxStyle.Critical)
+                                    MsgBox("School= " & SchoolName & vbCrLf & "Please enter ""Total Meals Served During the Month in Upper Primary", MsgBoxStyle.Critical)
                                 Else
                                     ' In this category the Upper Primary totals combine both
                                     ' levels from Sheet1. Meals are K + L, e.g. 120 + 80 =
@@ -606,7 +606,7 @@ Partial Public Class frmAutomate
                                     ExWS.Cells(row, 18).value = 0
                                 Else
                                     If ExWSPFMS.Cells(SchoolRow, 6).value > 31 Then
-                                        MsgBox("School= " & mystr & vbCrLf & "No. of School days During Month can not be greater than 31", MsgBoxStyle.Critical)
+                                        MsgBox("School= " & SchoolName & vbCrLf & "No. of School days During Month can not be greater than 31", MsgBoxStyle.Critical)
                                         str2 = str2 + ", School days is greater than 31"
                                     Else
                                         ExWS.Cells(row, 16).value = ExWSPFMS.Cells(SchoolRow, 6).value
@@ -614,18 +614,18 @@ Partial Public Class frmAutomate
 
                                     If ExWSPFMS.Cells(SchoolRow, 6).value > -1 Then
                                         If ExWSPFMS.Cells(SchoolRow, 7).value > ExWSPFMS.Cells(SchoolRow, 6).value Then
-                                            MsgBox("School= " & mystr & vbCrLf & "Actual No of Days MDM served can not be greater than No. of School days During Month", MsgBoxStyle.Critical)
+                                            MsgBox("School= " & SchoolName & vbCrLf & "Actual No of Days MDM served can not be greater than No. of School days During Month", MsgBoxStyle.Critical)
                                             str2 = str2 + ", Actual No of Days MDM served is greater than No. of School days During Month"
                                         Else
                                             ExWS.Cells(row, 17).value = ExWSPFMS.Cells(SchoolRow, 7).value
                                         End If
                                     Else
-                                        MsgBox("School= " & mystr & vbCrLf & "Please enter ""No. of School days During Month"" first!", MsgBoxStyle.Critical)
+                                        MsgBox("School= " & SchoolName & vbCrLf & "Please enter ""No. of School days During Month"" first!", MsgBoxStyle.Critical)
                                     End If
                                     If ExWSPFMS.Cells(SchoolRow, 10).value > -1 Then
                                         ExWS.Cells(row, 18).value = ExWSPFMS.Cells(SchoolRow, 10).value
                                     Else
-                                        MsgBox("School= " & mystr & vbCrLf & "Please enter ""Total Meals Served During the Month in Balvatika", MsgBoxStyle.Critical)
+                                        MsgBox("School= " & SchoolName & vbCrLf & "Please enter ""Total Meals Served During the Month in Balvatika", MsgBoxStyle.Critical)
                                         str2 = str2 + ", Please enter Total Meals Served During the Month in Balvatika"
                                     End If
                                 End If
@@ -650,7 +650,7 @@ Partial Public Class frmAutomate
                                 If ExWSPFMS.Cells(SchoolRow, 11).value > -1 Then
                                     ExWS.Cells(row, 22).value = ExWSPFMS.Cells(SchoolRow, 11).value
                                 Else
-                                    MsgBox("School= " & mystr & vbCrLf & "Please enter ""Total Meals Served During the Month in Primary", MsgBoxStyle.Critical)
+                                    MsgBox("School= " & SchoolName & vbCrLf & "Please enter ""Total Meals Served During the Month in Primary", MsgBoxStyle.Critical)
                                 End If
 
                                 ExWS.Cells(row, 23).value = ExWSPFMS.Cells(SchoolRow, 58).value
@@ -790,7 +790,7 @@ Partial Public Class frmAutomate
                                 ' in Yr_Data unwritten and blocks the macro; No stops the run.
                                 ' IFATotal is used only in this message.
                                 Dim str6 As String
-                                str6 = MsgBox("School= " & mystr & vbCrLf & "Enrolment= " & sum & vbCrLf & "Total IFA Tablet (Boys+Girls)= " & IFATotal & vbCrLf & "Sum of Children [Boys and Girls] received 4 IFA tablet shuold not be greater than School Enrolment. Kindly Enter correct no. of Boys or Girls Children. " & vbCrLf & "Would you like to continue?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical)
+                                str6 = MsgBox("School= " & SchoolName & vbCrLf & "Enrolment= " & sum & vbCrLf & "Total IFA Tablet (Boys+Girls)= " & IFATotal & vbCrLf & "Sum of Children [Boys and Girls] received 4 IFA tablet shuold not be greater than School Enrolment. Kindly Enter correct no. of Boys or Girls Children. " & vbCrLf & "Would you like to continue?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical)
                                 If str6 = vbYes Then
                                     bool = False
                                 Else
@@ -806,7 +806,7 @@ Partial Public Class frmAutomate
                             ' blocks the macro, and No stops the run.
                             If ExWSPFMS.Cells(SchoolRow, 45).value > sum Then
                                 Dim str5 As String
-                                str5 = MsgBox("School= " & mystr & vbCrLf & "No. of children screened by mobile health (RBSK) team can not be greater than School Enrolment. Kindly Enter correct no. of Children. " & vbCrLf & "Would you like to continue?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical)
+                                str5 = MsgBox("School= " & SchoolName & vbCrLf & "No. of children screened by mobile health (RBSK) team can not be greater than School Enrolment. Kindly Enter correct no. of Children. " & vbCrLf & "Would you like to continue?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical)
                                 If str5 = vbYes Then
                                     bool = False
                                 Else
@@ -818,7 +818,7 @@ Partial Public Class frmAutomate
 
                             If ExWSPFMS.Cells(SchoolRow, 46).value > sum Then
                                 Dim str4 As String
-                                str4 = MsgBox("School= " & mystr & vbCrLf & "No. of children referred by mobile health (RBSK) team can not be greater than School Enrolment. Kindly Enter correct no. of Children. " & vbCrLf & "Would you like to continue?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical)
+                                str4 = MsgBox("School= " & SchoolName & vbCrLf & "No. of children referred by mobile health (RBSK) team can not be greater than School Enrolment. Kindly Enter correct no. of Children. " & vbCrLf & "Would you like to continue?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical)
                                 If str4 = vbYes Then
                                     bool = False
                                 Else
