@@ -789,9 +789,9 @@ Partial Public Class frmAutomate
                                 ' against 150), the user is asked. Yes leaves both IFA cells
                                 ' in Yr_Data unwritten and blocks the macro; No stops the run.
                                 ' IFATotal is used only in this message.
-                                Dim str6 As String
-                                str6 = MsgBox("School= " & SchoolName & vbCrLf & "Enrolment= " & sum & vbCrLf & "Total IFA Tablet (Boys+Girls)= " & IFATotal & vbCrLf & "Sum of Children [Boys and Girls] received 4 IFA tablet shuold not be greater than School Enrolment. Kindly Enter correct no. of Boys or Girls Children. " & vbCrLf & "Would you like to continue?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical)
-                                If str6 = vbYes Then
+                                Dim ResStr As String
+                                ResStr = MsgBox("School= " & SchoolName & vbCrLf & "Enrolment= " & sum & vbCrLf & "Total IFA Tablet (Boys+Girls)= " & IFATotal & vbCrLf & "Sum of Children [Boys and Girls] received 4 IFA tablet shuold not be greater than School Enrolment. Kindly Enter correct no. of Boys or Girls Children. " & vbCrLf & "Would you like to continue?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical)
+                                If ResStr = vbYes Then
                                     bool = False
                                 Else
                                     GoTo ProcessProper
@@ -805,9 +805,9 @@ Partial Public Class frmAutomate
                             ' enrolment triggers a prompt, Yes leaves the cell unwritten and
                             ' blocks the macro, and No stops the run.
                             If ExWSPFMS.Cells(SchoolRow, 45).value > sum Then
-                                Dim str5 As String
-                                str5 = MsgBox("School= " & SchoolName & vbCrLf & "No. of children screened by mobile health (RBSK) team can not be greater than School Enrolment. Kindly Enter correct no. of Children. " & vbCrLf & "Would you like to continue?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical)
-                                If str5 = vbYes Then
+                                Dim ResStr As String
+                                ResStr = MsgBox("School= " & SchoolName & vbCrLf & "No. of children screened by mobile health (RBSK) team can not be greater than School Enrolment. Kindly Enter correct no. of Children. " & vbCrLf & "Would you like to continue?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical)
+                                If ResStr = vbYes Then
                                     bool = False
                                 Else
                                     GoTo ProcessProper
@@ -817,9 +817,9 @@ Partial Public Class frmAutomate
                             End If
 
                             If ExWSPFMS.Cells(SchoolRow, 46).value > sum Then
-                                Dim str4 As String
-                                str4 = MsgBox("School= " & SchoolName & vbCrLf & "No. of children referred by mobile health (RBSK) team can not be greater than School Enrolment. Kindly Enter correct no. of Children. " & vbCrLf & "Would you like to continue?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical)
-                                If str4 = vbYes Then
+                                Dim ResStr As String
+                                ResStr = MsgBox("School= " & SchoolName & vbCrLf & "No. of children referred by mobile health (RBSK) team can not be greater than School Enrolment. Kindly Enter correct no. of Children. " & vbCrLf & "Would you like to continue?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical)
+                                If ResStr = vbYes Then
                                     bool = False
                                 Else
                                     GoTo ProcessProper
