@@ -33,7 +33,7 @@ Partial Public Class frmAutomate
         Label1.Text = "Initializing the process...." & vbCrLf & "Please wait...."
 
         Dim ps As System.Diagnostics.Process()
-        Dim str2 As String
+        Dim Remark As String
         Dim lasttime As DateTime
 
         ' Each running Excel process needs its own confirmation before it is killed. Declining
@@ -282,8 +282,8 @@ Partial Public Class frmAutomate
             Dim K, UnitAmt As Integer
             K = 0
             UnitAmt = 0
-            str2 = ""
-            Dim bool As Boolean = True
+            Remark = ""
+            Dim AllCellsUpdated As Boolean = True
             Dim Protectpass As String
             Protectpass = "Path1234"
             Dim sum, IFATotal As Integer
@@ -326,7 +326,7 @@ Partial Public Class frmAutomate
                 Dim row As Integer
                 ' Data in Yr_Data starts at row 10.
                 For row = 10 To wsLastRow
-                    str2 = ""
+                    Remark = ""
                     '----------------------- Start Validation -------------------
                     If ExWS.Cells(row, 1).value < 1 Then
                         ' The first row whose serial in column 1 is below 1 ends the loop, and
@@ -350,11 +350,11 @@ Partial Public Class frmAutomate
                         'school not found
                         If IsNothing(rng) Then
                             ' For an unknown Dise code, Yes skips this school and blocks the
-                            ' macro through bool. No stops the whole run at ProcessProper.
+                            ' macro. No stops the whole run at ProcessProper.
                             Dim ResStr As String
                             ResStr = MsgBox("School Not found." & vbCrLf & ExWS.Cells(row, 6).value & vbCrLf & ExWS.Cells(row, 112).value & vbCrLf & "Would you like to continue ?", MsgBoxStyle.Information + MsgBoxStyle.YesNo)
                             If ResStr = vbYes Then
-                                bool = False
+                                AllCellsUpdated = False
                                 GoTo ProcessNext
                             Else
                                 GoTo ProcessProper
@@ -365,7 +365,7 @@ Partial Public Class frmAutomate
                             Dim ResStr As String
                             ResStr = MsgBox("Please provide valid Dise code. Dise code must be in numeric" & vbCrLf & "Would you like to continue?", MsgBoxStyle.Information + MsgBoxStyle.YesNo)
                             If ResStr = vbYes Then
-                                bool = False
+                                AllCellsUpdated = False
                                 GoTo ProcessNext
                             Else
                                 GoTo ProcessProper
@@ -381,13 +381,13 @@ Partial Public Class frmAutomate
                             ' Characters 4 to 12 of Yr_Data column 12 must equal Sheet1 column
                             ' D: a cell whose 4th to 12th characters are 2021-2022 matches D =
                             ' 2021-2022. Either answer overwrites D with the Yr_Data year. Yes
-                            ' skips this school's figures and blocks the macro through bool; No
+                            ' skips this school's figures and blocks the macro; No
                             ' also writes the remark and stops the run.
                             Dim ResStr As String
                             ResStr = MsgBox("School= " & SchoolName & vbCrLf & "Financial Year Does not matched." & vbCrLf & "Would you like to continue?", MsgBoxStyle.Information + MsgBoxStyle.YesNo)
                             If ResStr = vbYes Then
-                                bool = False
-                                str2 = "Financial Year Does not matched."
+                                AllCellsUpdated = False
+                                Remark = "Financial Year Does not matched."
                                 ExWSPFMS.Cells(SchoolRow, 4).value = Mid(ExWS.Cells(row, 12).value, 4, 9)
                                 GoTo ProcessNext
                             Else
@@ -401,7 +401,7 @@ Partial Public Class frmAutomate
                             ' "January" both match a value ending in "JAN". On a mismatch the
                             ' row is removed from Yr_Data and only the remark is written to
                             ' Sheet1. No figures are copied and the run carries on.
-                            str2 = "Month does not matched" & vbCrLf & Microsoft.VisualBasic.Right(ExWS.Cells(row, 13).value, 3).ToString
+                            Remark = "Month does not matched" & vbCrLf & Microsoft.VisualBasic.Right(ExWS.Cells(row, 13).value, 3).ToString
                             ExWS.Unprotect(Protectpass)
                             ExWS.Range("a" & row).EntireRow.Delete()
                             ExWS.Protect(Protectpass)
@@ -410,7 +410,7 @@ Partial Public Class frmAutomate
                             ' skipped.
                             row -= 1
                             wsLastRow -= 1
-                            ExWSPFMS.Cells(SchoolRow, 47).value = str2
+                            ExWSPFMS.Cells(SchoolRow, 47).value = Remark
                         Else
                             ' Yr_Data is protected, so each change to columns 1 and 6 is
                             ' wrapped in Unprotect and Protect with the same password. Without
@@ -450,7 +450,7 @@ Partial Public Class frmAutomate
                                     ' processed.
                                     If ExWSPFMS.Cells(SchoolRow, 6).value > 31 Then
                                         MsgBox("School= " & SchoolName & vbCrLf & "No. of School days During Month can not be greater than 31", MsgBoxStyle.Critical)
-                                        str2 = str2 + "School days is greater than 31,"
+                                        Remark = Remark + "School days is greater than 31,"
                                     Else
                                         ExWS.Cells(row, 16).value = ExWSPFMS.Cells(SchoolRow, 6).value
                                     End If
@@ -462,7 +462,7 @@ Partial Public Class frmAutomate
                                     If ExWSPFMS.Cells(SchoolRow, 6).value > -1 Then
                                         If ExWSPFMS.Cells(SchoolRow, 7).value > ExWSPFMS.Cells(SchoolRow, 6).value Then
                                             MsgBox("School= " & SchoolName & vbCrLf & "Actual No of Days MDM served can not be greater than No. of School days During Month", MsgBoxStyle.Critical)
-                                            str2 = str2 + " Actual No of Days MDM served is greater than No. of School days During Month,"
+                                            Remark = Remark + " Actual No of Days MDM served is greater than No. of School days During Month,"
                                         Else
                                             ExWS.Cells(row, 17).value = ExWSPFMS.Cells(SchoolRow, 7).value
                                         End If
@@ -474,7 +474,7 @@ Partial Public Class frmAutomate
                                         ExWS.Cells(row, 18).value = ExWSPFMS.Cells(SchoolRow, 10).value
                                     Else
                                         MsgBox("School= " & SchoolName & vbCrLf & "Please enter ""Total Meals Served During the Month in Balvatika", MsgBoxStyle.Critical)
-                                        str2 = str2 + " Please enter Total Meals Served During the Month in Balvatika,"
+                                        Remark = Remark + " Please enter Total Meals Served During the Month in Balvatika,"
                                     End If
                                 End If
 
@@ -525,8 +525,8 @@ Partial Public Class frmAutomate
 
                                 ' The remark collects each problem message in turn and ends
                                 ' with "ok".
-                                str2 = str2 + " ok"
-                                ExWSPFMS.Cells(SchoolRow, 47).value = str2
+                                Remark = Remark + " ok"
+                                ExWSPFMS.Cells(SchoolRow, 47).value = Remark
 
                             ElseIf ExWS.Cells(row, 8).Value = "2|UPri" Then
                                 '----------------------------Verifying the Upper Primary Category Data ----------------------------------------------------
@@ -576,8 +576,8 @@ Partial Public Class frmAutomate
                                 ExWS.Cells(row, 69).value = CDbl(ExWSPFMS.Cells(SchoolRow, 32).value) + CDbl(ExWSPFMS.Cells(SchoolRow, 34).value)
                                 ExWS.Cells(row, 70).value = CDbl(ExWSPFMS.Cells(SchoolRow, 33).value) + CDbl(ExWSPFMS.Cells(SchoolRow, 35).value)
 
-                                str2 = str2 + ", ok"
-                                ExWSPFMS.Cells(SchoolRow, 47).value = str2
+                                Remark = Remark + ", ok"
+                                ExWSPFMS.Cells(SchoolRow, 47).value = Remark
 
                             ElseIf ExWS.Cells(row, 8).Value = "50|Pri with UPri" Then
                                 '----------------------------Verifying both Primary and Upper Primary Category---------------------------------------
@@ -607,7 +607,7 @@ Partial Public Class frmAutomate
                                 Else
                                     If ExWSPFMS.Cells(SchoolRow, 6).value > 31 Then
                                         MsgBox("School= " & SchoolName & vbCrLf & "No. of School days During Month can not be greater than 31", MsgBoxStyle.Critical)
-                                        str2 = str2 + ", School days is greater than 31"
+                                        Remark = Remark + ", School days is greater than 31"
                                     Else
                                         ExWS.Cells(row, 16).value = ExWSPFMS.Cells(SchoolRow, 6).value
                                     End If
@@ -615,7 +615,7 @@ Partial Public Class frmAutomate
                                     If ExWSPFMS.Cells(SchoolRow, 6).value > -1 Then
                                         If ExWSPFMS.Cells(SchoolRow, 7).value > ExWSPFMS.Cells(SchoolRow, 6).value Then
                                             MsgBox("School= " & SchoolName & vbCrLf & "Actual No of Days MDM served can not be greater than No. of School days During Month", MsgBoxStyle.Critical)
-                                            str2 = str2 + ", Actual No of Days MDM served is greater than No. of School days During Month"
+                                            Remark = Remark + ", Actual No of Days MDM served is greater than No. of School days During Month"
                                         Else
                                             ExWS.Cells(row, 17).value = ExWSPFMS.Cells(SchoolRow, 7).value
                                         End If
@@ -626,7 +626,7 @@ Partial Public Class frmAutomate
                                         ExWS.Cells(row, 18).value = ExWSPFMS.Cells(SchoolRow, 10).value
                                     Else
                                         MsgBox("School= " & SchoolName & vbCrLf & "Please enter ""Total Meals Served During the Month in Balvatika", MsgBoxStyle.Critical)
-                                        str2 = str2 + ", Please enter Total Meals Served During the Month in Balvatika"
+                                        Remark = Remark + ", Please enter Total Meals Served During the Month in Balvatika"
                                     End If
                                 End If
                                 'End of Meal Service
@@ -707,14 +707,14 @@ Partial Public Class frmAutomate
                                 ExWS.Cells(row, 69).value = ExWSPFMS.Cells(SchoolRow, 34).value
                                 ExWS.Cells(row, 70).value = ExWSPFMS.Cells(SchoolRow, 35).value
 
-                                str2 = "ok"
-                                ExWSPFMS.Cells(SchoolRow, 47).value = str2
+                                Remark = "ok"
+                                ExWSPFMS.Cells(SchoolRow, 47).value = Remark
                             Else
                                 ' Any other category ends processing for this school only.
-                                ' bool is left as it is, so the macro can still run.
+                                ' AllCellsUpdated is left as it is, so the macro can still run.
                                 MsgBox("Error Code : 102 (other Categoty)" & vbCrLf & "Please contact to the Administrator")
-                                str2 = "Other Category"
-                                ExWSPFMS.Cells(SchoolRow, 47).value = str2
+                                Remark = "Other Category"
+                                ExWSPFMS.Cells(SchoolRow, 47).value = Remark
                                 GoTo ProcessNext
                             End If
 
@@ -792,7 +792,7 @@ Partial Public Class frmAutomate
                                 Dim ResStr As String
                                 ResStr = MsgBox("School= " & SchoolName & vbCrLf & "Enrolment= " & sum & vbCrLf & "Total IFA Tablet (Boys+Girls)= " & IFATotal & vbCrLf & "Sum of Children [Boys and Girls] received 4 IFA tablet shuold not be greater than School Enrolment. Kindly Enter correct no. of Boys or Girls Children. " & vbCrLf & "Would you like to continue?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical)
                                 If ResStr = vbYes Then
-                                    bool = False
+                                    AllCellsUpdated = False
                                 Else
                                     GoTo ProcessProper
                                 End If
@@ -808,7 +808,7 @@ Partial Public Class frmAutomate
                                 Dim ResStr As String
                                 ResStr = MsgBox("School= " & SchoolName & vbCrLf & "No. of children screened by mobile health (RBSK) team can not be greater than School Enrolment. Kindly Enter correct no. of Children. " & vbCrLf & "Would you like to continue?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical)
                                 If ResStr = vbYes Then
-                                    bool = False
+                                    AllCellsUpdated = False
                                 Else
                                     GoTo ProcessProper
                                 End If
@@ -820,7 +820,7 @@ Partial Public Class frmAutomate
                                 Dim ResStr As String
                                 ResStr = MsgBox("School= " & SchoolName & vbCrLf & "No. of children referred by mobile health (RBSK) team can not be greater than School Enrolment. Kindly Enter correct no. of Children. " & vbCrLf & "Would you like to continue?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical)
                                 If ResStr = vbYes Then
-                                    bool = False
+                                    AllCellsUpdated = False
                                 Else
                                     GoTo ProcessProper
                                 End If
@@ -1200,9 +1200,9 @@ ProcessNext:
                 ExWBPFMS.Save()
                 ExWB.Save()
 
-                ' bool is False after any school was skipped or a health check was overridden.
-                ' The data is still saved but the macro is not run.
-                If bool = False Then
+                ' AllCellsUpdated is False after any school was skipped or a health check was
+                ' overridden. The data is still saved but the macro is not run.
+                If AllCellsUpdated = False Then
                     MsgBox("XML couldn't be created as few cells are not updated in the excel" & vbCrLf & "Some schools are not available. Please Check your excel file .")
                 Else
                     Label1.Text = "Select a folder to save the XML file"
