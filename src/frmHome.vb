@@ -14,7 +14,7 @@ Public Class frmHome
     End Sub
 
 
-    Private Sub Button4_Click(sender As Object, e As EventArgs) Handles btnAutomateProcess.Click
+    Private Sub btnAutomateProcess_Click(sender As Object, e As EventArgs) Handles btnAutomateProcess.Click
         ' TopLevel must be False before the form is added to pbLogo.Controls, because adding a
         ' top-level form as a child control throws.
         frmAutomate.TopLevel = False
