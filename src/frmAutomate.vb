@@ -78,11 +78,11 @@ Partial Public Class frmAutomate
         Try
             ' The upload workbook must have sheets named "Yr_Data" and "x", and the offline
             ' workbook one named "Sheet1"; a missing name throws into the Catch below.
-            Dim ExWB As Microsoft.Office.Interop.Excel.Workbook = xlap.Workbooks.Open(txtOn.Text.Trim.ToString)
+            Dim ExWB As Microsoft.Office.Interop.Excel.Workbook = xlap.Workbooks.Open(txtOn.Text.Trim)
             Dim ExWS As Microsoft.Office.Interop.Excel.Worksheet = ExWB.Worksheets("Yr_Data")
             Dim ExWsEdu As Microsoft.Office.Interop.Excel.Worksheet = ExWB.Worksheets("x")
 
-            Dim ExWBPFMS As Microsoft.Office.Interop.Excel.Workbook = xlapPfms.Workbooks.Open(txtOff.Text.Trim.ToString)
+            Dim ExWBPFMS As Microsoft.Office.Interop.Excel.Workbook = xlapPfms.Workbooks.Open(txtOff.Text.Trim)
             Dim ExWSPFMS As Microsoft.Office.Interop.Excel.Worksheet = ExWBPFMS.Worksheets("Sheet1")
 
             ' Rows 1 to 3 of Sheet1 are rewritten as the header on every run. Every
@@ -314,11 +314,11 @@ Partial Public Class frmAutomate
 
             ' The last data row is the last filled cell in column B, found by searching up
             ' from the bottom of Yr_Data.
-            Dim wsLastRow As Long = Int(ExWS.Range("B" & ExWS.Rows.Count).End(Excel.XlDirection.xlUp).Row)
-            Dim PfmsLstRow As Long = Int(ExWSPFMS.Range("B" & ExWSPFMS.Rows.Count).End(Excel.XlDirection.xlUp).Row)
+            Dim wsLastRow As Long = ExWS.Range("B" & ExWS.Rows.Count).End(Excel.XlDirection.xlUp).Row
+            Dim PfmsLstRow As Long = ExWSPFMS.Range("B" & ExWSPFMS.Rows.Count).End(Excel.XlDirection.xlUp).Row
 
             ' The bar has one step per row from row 10 to that last row.
-            ProgressBar1.Maximum = CInt((wsLastRow - 9))
+            ProgressBar1.Maximum = CInt(wsLastRow - 9)
 
             If wsLastRow < 10 Then
                 MsgBox("No Data found in Trg Excel file")
@@ -361,7 +361,7 @@ Partial Public Class frmAutomate
                             End If
                         End If
 
-                        If Not IsNumeric((rng.Row)) Then
+                        If Not IsNumeric(rng.Row) Then
                             Dim ResStr As String
                             ResStr = MsgBox("Please provide valid Dise code. Dise code must be in numeric" & vbCrLf & "Would you like to continue?", MsgBoxStyle.Information + MsgBoxStyle.YesNo)
                             If ResStr = vbYes Then
@@ -401,7 +401,7 @@ Partial Public Class frmAutomate
                             ' "January" both match a value ending in "JAN". On a mismatch the
                             ' row is removed from Yr_Data and only the remark is written to
                             ' Sheet1. No figures are copied and the run carries on.
-                            Remark = "Month does not matched" & vbCrLf & Microsoft.VisualBasic.Right(ExWS.Cells(row, 13).value, 3).ToString
+                            Remark = "Month does not matched" & vbCrLf & Microsoft.VisualBasic.Right(ExWS.Cells(row, 13).value, 3)
                             ExWS.Unprotect(Protectpass)
                             ExWS.Range("a" & row).EntireRow.Delete()
                             ExWS.Protect(Protectpass)
@@ -419,7 +419,7 @@ Partial Public Class frmAutomate
                             ExWS.Cells(row, 6).value = SchoolName.Replace("’", "")
                             ' Serials are rewritten from the row index (row 10 becomes 1), so
                             ' they stay continuous after deletions above.
-                            ExWS.Cells(row, 1).value = (row - 9)
+                            ExWS.Cells(row, 1).value = row - 9
                             ExWS.Protect(Protectpass)
                             Label1.Text = ProgressBar1.Value & " No. of School Completed" & vbCrLf & "Data Entry Completing for '" & ExWS.Cells(row, 6).value & "'"
 
@@ -1192,7 +1192,7 @@ ProcessNext:
                 ' After the loop, row is one past the last row handled, so row - 10 counts the
                 ' data rows from row 10. A full pass over rows 10 to 14 leaves row at 15 and
                 ' writes 5. Stopping at a blank serial in row 15 also writes 5.
-                ExWsEdu.Range("o6").Value = (row - 10)
+                ExWsEdu.Range("o6").Value = row - 10
                 ExWsEdu.Protect(Protectpass)
 
                 ' Both workbooks are saved before the macro runs, so the copied figures are

@@ -34,7 +34,7 @@ Public Class frmChangePwd
                 txtConfirmPwd.Clear()
             End If
         Catch ex As Exception
-            MsgBox(ex.Message.ToString())
+            MsgBox(ex.Message)
         Finally
             If con.State = ConnectionState.Open Then
                 con.Close()

@@ -4,8 +4,8 @@ Public Class frmLogin
     Dim da As New MySqlDataAdapter
     Public Sub frmLoginLoad()
         If My.Settings.rememberMe = True Then
-            txtUserId.Text = My.Settings.userId.ToString
-            txtPassword.Text = My.Settings.password.ToString
+            txtUserId.Text = My.Settings.userId
+            txtPassword.Text = My.Settings.password
             chkRememberMe.Checked = True
         Else
             txtUserId.Clear()
@@ -247,7 +247,7 @@ Public Class frmLogin
                 MessageBox.Show("Please enter a valid mobile number." + Chr(13) + Chr(10) + "Thank You!")
             End If
         Catch ex As Exception
-            MsgBox(ex.Message.ToString())
+            MsgBox(ex.Message)
         Finally
             If con.State = ConnectionState.Open Then
                 con.Close()

@@ -39,7 +39,7 @@ Public Class frmNewUser
             MsgBox("Registration completed, Please sign in.", vbInformation, "PM-POSHAN MIS PRO")
             Me.Close()
         Catch ex As Exception
-            MsgBox(ex.Message.ToString())
+            MsgBox(ex.Message)
         Finally
             If con.State = ConnectionState.Open Then
                 con.Close()
