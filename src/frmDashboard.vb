@@ -5,9 +5,8 @@ Public Class frmDashboard
     End Sub
 
     Private Sub btnActivate_Click(sender As Object, e As EventArgs) Handles btnActivate.Click
-        Dim link = "https://forms.example/activation-request"
         ' On .NET Framework, Process.Start with a URL opens the default browser.
-        Process.Start(link)
+        Process.Start("https://forms.example/activation-request")
     End Sub
 
     Private Sub frmDashboard_Load(sender As Object, e As EventArgs) Handles MyBase.Load
