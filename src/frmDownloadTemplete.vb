@@ -328,18 +328,16 @@ Public Class frmDownloadTemplete
             End With
             If IO.File.Exists(FILE_NAME) = True Then
                 ' As in the blank version, the first free numbered name is used when the base name
-                ' is taken; the outer loop runs once.
-                For j = 1 To 1
-                    For i = 1 To Integer.MaxValue
-                        If System.IO.File.Exists(Environment.GetFolderPath(Environment.SpecialFolder.Desktop) & "\Bulk_Monthly_Data_Entry_Templete(" & i & ").xlsx") = False Then
-                            newWorkbook.SaveAs(Environment.GetFolderPath(Environment.SpecialFolder.Desktop) & "\Bulk_Monthly_Data_Entry_Templete(" & i & ").xlsx", _
-                                      Microsoft.Office.Interop.Excel.XlFileFormat.xlWorkbookDefault, Missing, Missing, _
-                                      Missing, Missing, Microsoft.Office.Interop.Excel.XlSaveAsAccessMode.xlNoChange)
+                ' is taken.
+                For i = 1 To Integer.MaxValue
+                    If System.IO.File.Exists(Environment.GetFolderPath(Environment.SpecialFolder.Desktop) & "\Bulk_Monthly_Data_Entry_Templete(" & i & ").xlsx") = False Then
+                        newWorkbook.SaveAs(Environment.GetFolderPath(Environment.SpecialFolder.Desktop) & "\Bulk_Monthly_Data_Entry_Templete(" & i & ").xlsx", _
+                                  Microsoft.Office.Interop.Excel.XlFileFormat.xlWorkbookDefault, Missing, Missing, _
+                                  Missing, Missing, Microsoft.Office.Interop.Excel.XlSaveAsAccessMode.xlNoChange)
 
-                            MsgBox("The file has been saved at " & Environment.GetFolderPath(Environment.SpecialFolder.Desktop) & "\Bulk_Monthly_Data_Entry_Templete(" & i & ").xlsx")
-                            Exit For
-                        End If
-                    Next
+                        MsgBox("The file has been saved at " & Environment.GetFolderPath(Environment.SpecialFolder.Desktop) & "\Bulk_Monthly_Data_Entry_Templete(" & i & ").xlsx")
+                        Exit For
+                    End If
                 Next
             Else
                 newWorkbook.SaveAs(FILE_NAME, _
