@@ -42,14 +42,14 @@ Partial Class frmHome
         Me.btnClose = New System.Windows.Forms.Button()
         Me.Panel3 = New System.Windows.Forms.Panel()
         Me.Label1 = New System.Windows.Forms.Label()
-        Me.pbLogo = New System.Windows.Forms.Panel()
+        Me.pnlContent = New System.Windows.Forms.Panel()
         Me.Panel5 = New System.Windows.Forms.Panel()
         Me.Panel1.SuspendLayout()
         Me.Panel2.SuspendLayout()
         CType(Me.pbCrown, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.PictureBox1, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.Panel3.SuspendLayout()
-        Me.pbLogo.SuspendLayout()
+        Me.pnlContent.SuspendLayout()
         Me.SuspendLayout()
         '
         'Panel1
@@ -312,14 +312,14 @@ Partial Class frmHome
         Me.Label1.TabIndex = 0
         Me.Label1.Text = "2022-2023"
         '
-        'pbLogo
+        'pnlContent
         '
-        Me.pbLogo.Controls.Add(Me.Panel5)
-        Me.pbLogo.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.pbLogo.Location = New System.Drawing.Point(158, 40)
-        Me.pbLogo.Name = "pbLogo"
-        Me.pbLogo.Size = New System.Drawing.Size(601, 400)
-        Me.pbLogo.TabIndex = 3
+        Me.pnlContent.Controls.Add(Me.Panel5)
+        Me.pnlContent.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.pnlContent.Location = New System.Drawing.Point(158, 40)
+        Me.pnlContent.Name = "pnlContent"
+        Me.pnlContent.Size = New System.Drawing.Size(601, 400)
+        Me.pnlContent.TabIndex = 3
         '
         'Panel5
         '
@@ -337,7 +337,7 @@ Partial Class frmHome
         Me.BackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(192, Byte), Integer))
         Me.ClientSize = New System.Drawing.Size(759, 470)
         Me.ControlBox = False
-        Me.Controls.Add(Me.pbLogo)
+        Me.Controls.Add(Me.pnlContent)
         Me.Controls.Add(Me.Panel1)
         Me.Controls.Add(Me.Panel2)
         Me.Controls.Add(Me.Panel3)
@@ -352,7 +352,7 @@ Partial Class frmHome
         CType(Me.PictureBox1, System.ComponentModel.ISupportInitialize).EndInit()
         Me.Panel3.ResumeLayout(False)
         Me.Panel3.PerformLayout()
-        Me.pbLogo.ResumeLayout(False)
+        Me.pnlContent.ResumeLayout(False)
         Me.ResumeLayout(False)
 
     End Sub
@@ -370,7 +370,7 @@ Partial Class frmHome
     Friend WithEvents Panel3 As Panel
     Friend WithEvents Label1 As Label
     Friend WithEvents lbAppTitle As Label
-    Friend WithEvents pbLogo As Panel
+    Friend WithEvents pnlContent As Panel
     Friend WithEvents Panel5 As Panel
     Friend WithEvents pbCrown As PictureBox
     Friend WithEvents btnStockRegister As Button

@@ -15,11 +15,11 @@ Public Class frmHome
 
 
     Private Sub btnAutomateProcess_Click(sender As Object, e As EventArgs) Handles btnAutomateProcess.Click
-        ' TopLevel must be False before the form is added to pbLogo.Controls, because adding a
+        ' TopLevel must be False before the form is added to pnlContent.Controls, because adding a
         ' top-level form as a child control throws.
         frmAutomate.TopLevel = False
-        pbLogo.Controls.Add(frmAutomate)
-        ' Opened pages stay in pbLogo, so BringToFront puts the chosen one above any page shown
+        pnlContent.Controls.Add(frmAutomate)
+        ' Opened pages stay in pnlContent, so BringToFront puts the chosen one above any page shown
         ' earlier.
         frmAutomate.Show()
         frmAutomate.BringToFront()
@@ -27,21 +27,21 @@ Public Class frmHome
 
     Private Sub btnDasboard_Click(sender As Object, e As EventArgs) Handles btnDasboard.Click
         frmPFMS.TopLevel = False
-        pbLogo.Controls.Add(frmPFMS)
+        pnlContent.Controls.Add(frmPFMS)
         frmPFMS.Show()
         frmPFMS.BringToFront()
     End Sub
 
     Private Sub btnDownloadTemplete_Click(sender As Object, e As EventArgs) Handles btnDownloadTemplete.Click
         frmDownloadTemplete.TopLevel = False
-        pbLogo.Controls.Add(frmDownloadTemplete)
+        pnlContent.Controls.Add(frmDownloadTemplete)
         frmDownloadTemplete.Show()
         frmDownloadTemplete.BringToFront()
     End Sub
 
     Private Sub btnChangePwd_Click(sender As Object, e As EventArgs) Handles btnChangePwd.Click
         frmChangePwd.TopLevel = False
-        pbLogo.Controls.Add(frmChangePwd)
+        pnlContent.Controls.Add(frmChangePwd)
         frmChangePwd.Show()
         frmChangePwd.BringToFront()
     End Sub
@@ -69,7 +69,7 @@ Public Class frmHome
 
     Private Sub btnStockRegister_Click(sender As Object, e As EventArgs) Handles btnStockRegister.Click
         frmStockRegister.TopLevel = False
-        pbLogo.Controls.Add(frmStockRegister)
+        pnlContent.Controls.Add(frmStockRegister)
         frmStockRegister.Show()
         frmStockRegister.BringToFront()
     End Sub
@@ -79,7 +79,7 @@ Public Class frmHome
     End Sub
     Private Sub btnCashBook_Click(sender As Object, e As EventArgs) Handles btnCashBook.Click
         frmCashBook.TopLevel = False
-        pbLogo.Controls.Add(frmCashBook)
+        pnlContent.Controls.Add(frmCashBook)
         frmCashBook.Show()
         frmCashBook.BringToFront()
     End Sub

@@ -136,7 +136,7 @@ Public Class SignInTests
             Threading.Thread.Sleep(20)
         Next
         Using shot As New Bitmap(1, 1), g = Graphics.FromImage(shot)
-            g.CopyFromScreen(F.frmHome.pbLogo.PointToScreen(New Point(10, 10)), Point.Empty, shot.Size)
+            g.CopyFromScreen(F.frmHome.pnlContent.PointToScreen(New Point(10, 10)), Point.Empty, shot.Size)
             Return shot.GetPixel(0, 0).ToArgb()
         End Using
     End Function
