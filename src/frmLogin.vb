@@ -1,7 +1,5 @@
 Imports MySql.Data.MySqlClient
-Imports System.Drawing.Font
 Public Class frmLogin
-    Dim da As New MySqlDataAdapter
     Public Sub frmLoginLoad()
         If My.Settings.rememberMe = True Then
             txtUserId.Text = My.Settings.userId
